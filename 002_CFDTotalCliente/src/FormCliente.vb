@@ -620,7 +620,7 @@ Public Class FormCliente
             'GUARDAR TODOS LOS PARAMETROS DE LA CONFIGURACIÓN.
             If GuardarConfigUsuarios_CFD(Nueva_Config, msx) = False Then
                 msx = "Error al crear configuración del nuevo usuario " & msx
-                Log_App("", "Guardar configuración(es)", "", "Eliminar", "Fallo", msx)
+                Configuracion_Cfd_Total.Log_App("", "Guardar configuración(es)", "", "Eliminar", "Fallo", msx)
                 MsgBox(msx, MsgBoxStyle.Information, "Configuración usuario ")
                 Exit Sub
             End If
@@ -645,7 +645,7 @@ Public Class FormCliente
             ' A False result here is only logged, and the form still closes with Fin_Correcto
             ' True.
             If Buscar_LineaConfig(Nueva_Config, dat, msx) = False Then
-                Log_App("", "Buscando configuración(es)", "", "Eliminar", "Fallo", msx)
+                Configuracion_Cfd_Total.Log_App("", "Buscando configuración(es)", "", "Eliminar", "Fallo", msx)
             End If
 
         End If
@@ -728,7 +728,7 @@ Public Class FormCliente
             'GUARDAR TODOS LOS PARAMETROS DE LA CONFIGURACIÓN.
             If GuardarConfigUsuarios_CFD(Nueva_Config, msx) = False Then
                 msx = "Error al crear configuración del nuevo usuario " & msx
-                Log_App("", "Guardar configuración(es)", "", "Eliminar", "Fallo", msx)
+                Configuracion_Cfd_Total.Log_App("", "Guardar configuración(es)", "", "Eliminar", "Fallo", msx)
                 MsgBox(msx, MsgBoxStyle.Information, "Configuración usuario ")
                 Exit Sub
             End If
@@ -749,7 +749,7 @@ Public Class FormCliente
             End If
 
             If Buscar_LineaConfig(Nueva_Config, dat, msx) = False Then
-                Log_App("", "Buscando configuración(es)", "", "Eliminar", "Fallo", msx)
+                Configuracion_Cfd_Total.Log_App("", "Buscando configuración(es)", "", "Eliminar", "Fallo", msx)
             End If
 
         End If

@@ -5,6 +5,121 @@ Imports System.Xml.Serialization
 
 Namespace CFDWEB
     
+    ''' <summary>
+    ''' The SOAP 1.1 client of the document service. Url is set by each caller from the WSP setting.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5420"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Web.Services.WebServiceBindingAttribute(Name:="ServiceSoap", [Namespace]:="http://tempuri.org/")>  _
+    Partial Public Class Service
+        Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/ConsultaCFD", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function ConsultaCFD(ByVal Usuario As ClassUsuario, ByVal Consulta As ClassConsulta) As ClassRespConsultaCFD
+            Dim results() As Object = Me.Invoke("ConsultaCFD", New Object() {Usuario, Consulta})
+            Return CType(results(0),ClassRespConsultaCFD)
+        End Function
+        
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/DescargaCFD", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function DescargaCFD(ByVal Usuario As ClassUsuario, ByVal Descarga As ClassDescarga) As ClassRespDescargaCFD
+            Dim results() As Object = Me.Invoke("DescargaCFD", New Object() {Usuario, Descarga})
+            Return CType(results(0),ClassRespDescargaCFD)
+        End Function
+        
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/ActualizaCFD", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function ActualizaCFD(ByVal Usuario As ClassUsuario, ByVal Actualiza() As ClassActualiza) As ClassRespActualizaCFD
+            Dim results() As Object = Me.Invoke("ActualizaCFD", New Object() {Usuario, Actualiza})
+            Return CType(results(0),ClassRespActualizaCFD)
+        End Function
+    End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.5476"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://tempuri.org/")>  _
+    Partial Public Class ClassUsuario
+        
+        Private tipoUsuarioField As Integer
+        
+        Private usuarioField As String
+        
+        Private passwordField As String
+        
+        Private tipoDescargaField As ClassTransaccion
+        
+        Public Property TipoUsuario() As Integer
+            Get
+                Return Me.tipoUsuarioField
+            End Get
+            Set
+                Me.tipoUsuarioField = value
+            End Set
+        End Property
+        
+        Public Property Usuario() As String
+            Get
+                Return Me.usuarioField
+            End Get
+            Set
+                Me.usuarioField = value
+            End Set
+        End Property
+        
+        Public Property Password() As String
+            Get
+                Return Me.passwordField
+            End Get
+            Set
+                Me.passwordField = value
+            End Set
+        End Property
+        
+        Public Property TipoDescarga() As ClassTransaccion
+            Get
+                Return Me.tipoDescargaField
+            End Get
+            Set
+                Me.tipoDescargaField = value
+            End Set
+        End Property
+    End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.5476"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://tempuri.org/")>  _
+    Partial Public Class ClassTransaccion
+        
+        Private cFDiField As Boolean
+        
+        Private nominaField As Boolean
+        
+        Public Property CFDi() As Boolean
+            Get
+                Return Me.cFDiField
+            End Get
+            Set
+                Me.cFDiField = value
+            End Set
+        End Property
+        
+        Public Property Nomina() As Boolean
+            Get
+                Return Me.nominaField
+            End Get
+            Set
+                Me.nominaField = value
+            End Set
+        End Property
+    End Class
+    
     <System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.5476"),  _
      System.SerializableAttribute(),  _
