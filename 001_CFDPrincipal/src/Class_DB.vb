@@ -132,7 +132,7 @@ Public Class Class_DB
     Public Shared Function Guardando_No_ActualizadosBD(ByVal Formato As String, ByVal IdDoc As String, ByVal RFC_Receptor As String, ByVal wsuser As CFD_Total_Cliente.CFDWEB.ClassUsuario, ByVal Perfil As String, ByVal PAthD As String, ByVal NameD As String, ByRef Msge As String) As Boolean
         Try
             Dim Query As String = "insert into " & Principal.DB_Name_NoActualizado & "  (idDoc,RFC_Receptor,Formato,TipoU,Usuario,Pass,Perfil,PathD,NombreA ) values (?, ?, ?, ?, ?, ?, ?, ?, ?)"
-            If EjecutaQueryParametros(Query, New Object() {IdDoc, RFC_Receptor, Formato, wsuser.TipoUsuario, wsuser.Usuario, wsuser.Password, Perfil, PAthD, NameD & " "}, Msge) = False Then
+            If EjecutaQueryParametros(Query, New Object() {IdDoc, RFC_Receptor, Formato, wsuser.TipoUsuario, wsuser.Usuario, wsuser.Password, Perfil, PAthD, NameD}, Msge) = False Then
                 Return False
             End If
             Return True
@@ -175,7 +175,6 @@ Public Class Class_DB
         Try
 
             Application.DoEvents()
-            Dim ConStr As String = "PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" + Application.StartupPath + "\BD\" & NameBDTemp & ".mdb"
             Conexion = New OleDbConnection(ConStr)
             cmd.Connection = Conexion
             cmd.CommandText = SqlStr

@@ -21,4 +21,28 @@ Public Module Prueba
             .vActivo = "1", .vDescargaFam = "0", .vDownCFDi = "1", .vDownNomina = "0",
             .vRespuesta = "0", .vResp_txt = "0", .vResp_pdf = "0", .vComenta = "1"}
     End Function
+
+    ''' <summary>
+    ''' Points Class_DB at a new database in a temporary BD folder that holds the shipped
+    ''' BD/Esquema.sql, so the first query makes it from the schema.
+    ''' </summary>
+    Public Sub BaseNueva()
+        Dim BD As String = IO.Path.Combine(NuevaCarpeta(), "BD")
+        IO.Directory.CreateDirectory(BD)
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "BD", "Esquema.sql"), IO.Path.Combine(BD, "Esquema.sql"))
+        Class_DB.ConStr = "PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" & BD & "\" & Class_DB.NameBDTemp & ".mdb"
+        Class_DB.Conexion = New OleDbConnection(Class_DB.ConStr)
+    End Sub
+
+    Public Function Documento(ByVal Id As String) As ClassContenido_Cliente
+        Return New ClassContenido_Cliente With {
+            .IdDocto = Id, .Serie = "A", .Folio = "10", .RFC_Receptor = "XAXX010101000", .RFC_Emisor = "EKU9003173C9",
+            .NoEmisor = "77", .FechaDocto = #12/1/2026#, .FechaProceso = #12/2/2026#, .Monto = "1160.00",
+            .TipoTransaccion = "Factura", .TipoEnvio = "Normal", .Referencia = "O'Brien",
+            .Formato = New ClassFormato_cliente With {.xml = True, .Pdf = True, .txt = False}}
+    End Function
+
+    Public Function Usuario() As CFDWEB.ClassUsuario
+        Return New CFDWEB.ClassUsuario With {.TipoUsuario = 1, .Usuario = "usuario1", .Password = "clave'1"}
+    End Function
 End Module
