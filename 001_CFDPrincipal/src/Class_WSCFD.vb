@@ -910,7 +910,7 @@ Public Class Class_WSCFD
                             Dim Buf As Byte()
                             Buf = ResDW.Archivo
 
-                            Stream_in.Write(Buf, 0, Buf.Length - 1)
+                            Stream_in.Write(Buf, 0, Buf.Length)
                             Stream_in.Close()
                             Log_Descarga(Perfil, "Descargado", Nomarch, "WS_Descarga", "Ok", "En la Carpeta " & Path_desc)
 
