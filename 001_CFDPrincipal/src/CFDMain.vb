@@ -516,7 +516,7 @@ Public Class CFDMain
                 TimerPrincipal.Interval = Milis
                 ' On a Windows Forms timer, Stop sets Enabled back to False. So the paused state
                 ' ends with the timer halted even though it was just enabled.
-                If 2 = Status Then TimerPrincipal.Stop() : Else : TimerPrincipal.Start()
+                If 2 = Status Then TimerPrincipal.Stop() Else TimerPrincipal.Start()
             End If
 
         Catch ex As Exception
