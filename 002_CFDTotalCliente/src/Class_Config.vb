@@ -900,7 +900,7 @@ Public Class Class_Config
 
             For Each ProcesoVar As Process In Process.GetProcesses
                 Application.DoEvents()
-                If Not ProcesoVar Is Nothing AndAlso NameApp = ProcesoVar.ProcessName Then
+                If Not ProcesoVar Is Nothing AndAlso (NameApp = ProcesoVar.ProcessName OrElse MismoProgramaMono(ProcesoVar, NameApp)) Then
                     Contar = Contar + 1
                 End If
             Next
@@ -912,6 +912,19 @@ Public Class Class_Config
             Return True
         Catch ex As Exception
             Err = ex.Message
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Under Mono another process is named after the runtime (mono-sgen), not after the program it
+    ''' runs; its command line names the program.
+    ''' </summary>
+    Private Shared Function MismoProgramaMono(ByVal Proceso As Process, ByVal NameApp As String) As Boolean
+        Try
+            If Not Proceso.ProcessName.StartsWith("mono") Then Return False
+            Return IO.File.ReadAllText("/proc/" & Proceso.Id & "/cmdline").Split(ChrW(0)).Any(Function(Arg) IO.Path.GetFileNameWithoutExtension(Arg) = NameApp)
+        Catch ex As Exception
             Return False
         End Try
     End Function
