@@ -69,7 +69,7 @@ Public Class DescargaTests
             Dim Xml As String = Ws.Archivo("F001.XML")
             Dim Descargas As String = ""
             Dim Todo As Class_Config.Class_TodoConfig = Preparar(Descargas)
-            Dim Lista As System.Windows.Forms.ListBox = Global.CFD_Principal.My.MyProject.Forms.CFDMain.ListBox1
+            Dim Lista As ListBox = Global.CFD_Principal.My.MyProject.Forms.CFDMain.ListBox1
             Dim Quitar As EventHandler = Sub(s, e)
                                              If CStr(Lista.SelectedItem).Contains("Archivos A Descargar") Then IO.File.Delete(Xml)
                                          End Sub
