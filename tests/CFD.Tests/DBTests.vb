@@ -6,9 +6,7 @@ Public Class DBTests
         Dim Formato As ClassFormato_cliente = Nothing
         Assert.True(Class_DB.Insert_DB_InCorrecto("Descarga", "Matriz", Documento("D1"), False, True, True, "/tmp/destino/", "/tmp/Temp/Matriz/", "A_10_D1", Formato, Msg, False), Msg)
         Assert.True(Formato.Pdf AndAlso Formato.xml AndAlso Not Formato.txt)
-        Dim Cuantos As Integer = -1
-        Assert.True(Class_DB.EjecutaQueryContar("Select count(1) from Descarga where IdDocto='D1' and Perfil='Matriz' and Pdf = true and Txt = false and Com = false", Cuantos, Msg), Msg)
-        Assert.Equal(1, Cuantos)
+        Assert.Equal(1, Contar("Select count(1) from Descarga where IdDocto='D1' and Perfil='Matriz' and Pdf = true and Txt = false and Com = false"))
     End Sub
 
     ''' <summary>
@@ -32,9 +30,7 @@ Public Class DBTests
         Assert.True(Class_DB.EjecutaQuerySql("Select query from NoDescargados where IdDocto='D2' and Descargado = false and Mover = false", Query, Msg), Msg)
         Assert.StartsWith("Insert into Descarga", Query)
         Assert.True(Class_DB.EjecutaQuery(Query, Msg), Msg)
-        Dim Cuantos As Integer
-        Assert.True(Class_DB.EjecutaQueryContar("Select count(1) from Descarga where IdDocto='D2' and Perfil='Matriz' and Referencia='O''Brien' and Serie='A' and Xml = true and Pdf = true and Txt = false and Path='/tmp/destino/CFDi/' and PathO='/tmp/Temp/Matriz/'", Cuantos, Msg), Msg)
-        Assert.Equal(1, Cuantos)
+        Assert.Equal(1, Contar("Select count(1) from Descarga where IdDocto='D2' and Perfil='Matriz' and Referencia='O''Brien' and Serie='A' and Xml = true and Pdf = true and Txt = false and Path='/tmp/destino/CFDi/' and PathO='/tmp/Temp/Matriz/'"))
     End Sub
 
     <Fact>

@@ -22,12 +22,6 @@ Public Class DescargaTests
         Return Todo
     End Function
 
-    Private Shared Function Contar(ByVal Sql As String) As Integer
-        Dim Cuantos As Integer, Msg As String = ""
-        Assert.True(Class_DB.EjecutaQueryContar(Sql, Cuantos, Msg), Msg)
-        Return Cuantos
-    End Function
-
     <Fact>
     Public Sub Descarga_ordena_y_marca_leido_y_la_segunda_no_trae_nada()
         Using Ws As New Servicio(Factura)

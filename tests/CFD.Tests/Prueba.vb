@@ -34,6 +34,13 @@ Public Module Prueba
         Class_DB.Conexion = New OleDbConnection(Class_DB.ConStr)
     End Sub
 
+    ''' <summary>Class_DB.EjecutaQueryContar of a query that must run.</summary>
+    Public Function Contar(ByVal Sql As String) As Integer
+        Dim Cuantos As Integer, Msg As String = ""
+        Assert.True(Class_DB.EjecutaQueryContar(Sql, Cuantos, Msg), Msg)
+        Return Cuantos
+    End Function
+
     Public Function Documento(ByVal Id As String) As ClassContenido_Cliente
         Return New ClassContenido_Cliente With {
             .IdDocto = Id, .Serie = "A", .Folio = "10", .RFC_Receptor = "XAXX010101000", .RFC_Emisor = "EKU9003173C9",

@@ -1,6 +1,6 @@
 ''' <summary>
-''' The web service stand-in, started in the test on a free port of 127.0.0.1 with a temporary data
-''' folder: one emisor user (1|usuario1|clave1, the test profile's) and the documents given.
+''' The web service stand-in, started in the test on a free port of 127.0.0.1 (or at the URL given)
+''' with a temporary data folder: one emisor user (1|usuario1|clave1, the test profile's) and the documents given.
 ''' </summary>
 Public Class Servicio
     Implements IDisposable
