@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports CFD_Total_Cliente
 
 ''' <summary>
@@ -400,6 +400,7 @@ Public Class CFDMain
         Dim msg As String = "", Msg_S As String
         Dim Msg_Mail As String
         Dim Tr_Milisegundos As Long
+        Dim Estado As Integer
         Status_TSS.Text = ""
         If Minutos_Ciclo >= 0 Then
             ' Despite its name, this value is in seconds, one per tick. For example, Minutos_Ciclo
@@ -459,10 +460,13 @@ Public Class CFDMain
 
 
                 ' The countdown restarts from zero after every scheduled download, so the cycle
-                ' length is measured from the end of the previous download.
+                ' length is measured from the end of the previous download. A download that failed
+                ' has stored the stopped status, and then the timer stays halted.
                 Segundos = 0
-                TimerPrincipal.Start()
-                TimerPrincipal.Enabled = True
+                If Class_Principal.Leer_Estatus(Estado, msg) = True AndAlso Estado = 1 Then
+                    TimerPrincipal.Start()
+                    TimerPrincipal.Enabled = True
+                End If
                 Reiniciar()
             End If
 

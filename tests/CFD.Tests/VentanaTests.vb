@@ -59,6 +59,23 @@ Public Class VentanaTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A scheduled download that fails (here with no user list) stores the stopped status, and the
+    ''' countdown stays halted with it.
+    ''' </summary>
+    <Fact>
+    Public Sub Ciclo_que_falla_deja_detenido_el_reloj()
+        Dim Carpeta As String = ""
+        Using Ventana As CFDMain = Abrir(1, Carpeta)
+            Ventana.Config_Usuarios = Nothing
+            Principal.Segundos = Principal.Minutos_Ciclo * 60
+            GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Ventana.TimerPrincipal, {EventArgs.Empty})
+            Assert.Equal("0", Leido(Carpeta))
+            Assert.Equal("Detenido...", Ventana.Status_TSS.Text)
+            Assert.False(Ventana.TimerPrincipal.Enabled)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Log_crea_la_carpeta_y_la_abre()
         Dim Carpeta As String = ""
