@@ -446,11 +446,12 @@ Public Class Class_WSCFD
                 End If
                 Intento += 1
                 MsgWs = "Al llamar al WS intento " & Intento & " " & ex.Message
-                Log_App(Perfil, "Consultando ws ", "", "Consulta_WS", "Ok", MsgWs)
+                Log_App(Perfil, "Consultando ws ", "", "Consulta_WS", "Fallo", MsgWs)
             End Try
         End While
 
-        Consulta_WS = True
+        ' Intento is 6 only when the query went through; a call that threw on every attempt failed.
+        Consulta_WS = (Intento = 6)
 
     End Function
     Private Shared Function Guardar_RespuestaWS(ByVal Name_Config As String, ByVal Tusuario As Integer, ByVal Vuser As CFDWEB.ClassUsuario, _

@@ -53,6 +53,23 @@ Public Class DescargaTests
     End Sub
 
     ''' <summary>
+    ''' With the service gone the query fails, and is shown as a failure, not as an empty answer.
+    ''' </summary>
+    <Fact>
+    Public Sub Consulta_sin_servicio_se_da_por_fallida()
+        Dim Descargas As String = ""
+        Dim Todo As Class_Config.Class_TodoConfig = Preparar(Descargas)
+        Using Ws As New Servicio()
+        End Using
+        Principal.Dormir = 0
+        Dim Msg As String = ""
+        Assert.True(Class_WSCFD.Principal_WS(Todo, 1, Msg), Msg)
+        Dim Lineas As IEnumerable(Of String) = Global.CFD_Principal.My.MyProject.Forms.CFDMain.ListBox1.Items.Cast(Of String)()
+        Assert.Contains(Lineas, Function(L) L.EndsWith("'Matriz'   Fallo"))
+        Assert.DoesNotContain(Lineas, Function(L) L.Contains("No hay archivos para descargar"))
+    End Sub
+
+    ''' <summary>
     ''' The XML file goes missing at the service after the query: it is kept in NoDescargados, and
     ''' the next run downloads it, moves it into place, marks it read and records it in Descarga.
     ''' </summary>
