@@ -694,7 +694,7 @@ Public Class Class_WSCFD
                             Generando_InsertNoDescargados(DB_Name_Descargados, PathO.ToString, PathPerfil, Nomdinamico, RespuestaWS(X), Name_Config, sqlD)
 
                             'Buscamos si ya existe en la tabla de descargados
-                            EjecutaQueryContar("Select count(1) from " & DB_Name_Descargados & " where Iddocto='" & SqlTexto(RespuestaWS(X).IdDocto) & "' and Rfc_Receptor='" & SqlTexto(RespuestaWS(X).RFC_Receptor) & "' and Perfil='" & SqlTexto(PathPerfil) & "'", xBD, msg)
+                            EjecutaQueryContar("Select count(1) from " & DB_Name_Descargados & " where Iddocto='" & SqlTexto(RespuestaWS(X).IdDocto) & "' and Rfc_Receptor='" & SqlTexto(RespuestaWS(X).RFC_Receptor) & "' and Perfil='" & SqlTexto(Name_Config) & "'", xBD, msg)
 
                             'Revisamos si ya existe o esta pendiente este archivo. 
                             If xBD = 0 Then

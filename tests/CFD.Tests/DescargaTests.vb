@@ -70,19 +70,22 @@ Public Class DescargaTests
     End Sub
 
     ''' <summary>
-    ''' The XML file goes missing at the service after the query: it is kept in NoDescargados, and
-    ''' the next run downloads it, moves it into place, marks it read and records it in Descarga.
+    ''' The TXT and XML files go missing at the service after the query. The TXT, the first format
+    ''' tried, is kept in NoDescargados; the XML failed once the PDF had recorded the document in
+    ''' Descarga, so it is not kept a second time (the service offers it while it is unread). The
+    ''' next run downloads both, moves them into place, marks them read and records them.
     ''' </summary>
     <Fact>
     Public Sub Archivo_que_falto_se_descarga_en_la_siguiente_corrida()
         Using Ws As New Servicio(Factura)
+            Dim Txt As String = Ws.Archivo("F001.TXT")
             Ws.Archivo("F001.PDF")
             Dim Xml As String = Ws.Archivo("F001.XML")
             Dim Descargas As String = ""
             Dim Todo As Class_Config.Class_TodoConfig = Preparar(Descargas)
             Dim Lista As ListBox = Global.CFD_Principal.My.MyProject.Forms.CFDMain.ListBox1
             Dim Quitar As EventHandler = Sub(s, e)
-                                             If CStr(Lista.SelectedItem).Contains("Archivos A Descargar") Then IO.File.Delete(Xml)
+                                             If CStr(Lista.SelectedItem).Contains("Archivos A Descargar") Then IO.File.Delete(Txt) : IO.File.Delete(Xml)
                                          End Sub
             AddHandler Lista.SelectedIndexChanged, Quitar
             Dim Msg As String = ""
@@ -91,17 +94,20 @@ Public Class DescargaTests
             Finally
                 RemoveHandler Lista.SelectedIndexChanged, Quitar
             End Try
-            Dim Final As String = Descargas & "/CFDi/PO-77/XAXX010101000/Factura/XML/A_101_XAXX010101000_F001.XML"
-            Assert.False(IO.File.Exists(Final))
-            Assert.Equal(1, Contar("Select count(1) from NoDescargados where IdDocto='F001' and Formato='XML' and Descargado = false"))
+            Dim Carpeta As String = Descargas & "/CFDi/PO-77/XAXX010101000/Factura/"
+            Assert.False(IO.File.Exists(Carpeta & "XML/A_101_XAXX010101000_F001.XML"))
+            Assert.Equal(1, Contar("Select count(1) from NoDescargados where IdDocto='F001' and Formato='TXT' and Descargado = false"))
+            Assert.Equal(1, Contar("Select count(1) from NoDescargados"))
             Assert.DoesNotContain("F001|XAXX010101000|XML", Ws.Leidos())
 
-            Ws.Archivo("F001.XML")
+            Ws.Archivo("F001.TXT") : Ws.Archivo("F001.XML")
             Assert.True(Class_WSCFD.Principal_WS(Todo, 1, Msg), Msg)
-            Assert.Equal("contenido de F001.XML", IO.File.ReadAllText(Final))
-            Assert.Contains("F001|XAXX010101000|XML", Ws.Leidos())
+            For Each Ext As String In {"TXT", "XML"}
+                Assert.Equal("contenido de F001." & Ext, IO.File.ReadAllText(Carpeta & Ext & "/A_101_XAXX010101000_F001." & Ext))
+                Assert.Contains("F001|XAXX010101000|" & Ext, Ws.Leidos())
+            Next
             Assert.Equal(0, Contar("Select count(1) from NoDescargados"))
-            Assert.Equal(1, Contar("Select count(1) from Descarga where IdDocto='F001' and Pdf = true and Xml = true"))
+            Assert.Equal(1, Contar("Select count(1) from Descarga where IdDocto='F001' and Txt = true and Pdf = true and Xml = true"))
         End Using
     End Sub
 End Class
