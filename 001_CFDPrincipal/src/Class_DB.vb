@@ -132,7 +132,7 @@ Public Class Class_DB
     Public Shared Function Guardando_No_ActualizadosBD(ByVal Formato As String, ByVal IdDoc As String, ByVal RFC_Receptor As String, ByVal wsuser As CFD_Total_Cliente.CFDWEB.ClassUsuario, ByVal Perfil As String, ByVal PAthD As String, ByVal NameD As String, ByRef Msge As String) As Boolean
         Try
             Dim Query As String = "insert into " & Principal.DB_Name_NoActualizado & "  (idDoc,RFC_Receptor,Formato,TipoU,Usuario,Pass,Perfil,PathD,NombreA ) values (?, ?, ?, ?, ?, ?, ?, ?, ?)"
-            If EjecutaQueryParametros(Query, New Object() {IdDoc, RFC_Receptor, Formato, wsuser.TipoUsuario, wsuser.Usuario, wsuser.Password, Perfil, PAthD, NameD}, Msge) = False Then
+            If EjecutaQueryParametros(Query, New Object() {IdDoc, RFC_Receptor, Formato, wsuser.TipoUsuario, wsuser.Usuario, CFD_Total_Cliente.Class_Config.ProtegerClave(wsuser.Password), Perfil, PAthD, NameD}, Msge) = False Then
                 Return False
             End If
             Return True

@@ -701,7 +701,7 @@ Public Class Class_WSCFD
                                 '_____________>> Modificado el 12-06-2010
 
                                 Dim str5 As String() = {"insert into ", DB_Name_NoDescargados, "(TipoU,Usuario,Pas,IdDocto,Rfc_Receptor,Formato,PathD,NameFile,Perfil,PathO,query) values (" _
-                                    , CStr(Vuser.TipoUsuario), ",'", SqlTexto(Vuser.Usuario), "', '", SqlTexto(Vuser.Password), "','", _
+                                    , CStr(Vuser.TipoUsuario), ",'", SqlTexto(Vuser.Usuario), "', '", SqlTexto(Class_Config.ProtegerClave(Vuser.Password)), "','", _
                                     SqlTexto(RespuestaWS(X).IdDocto), "','", SqlTexto(RespuestaWS(X).RFC_Receptor), "','", Ext, "','", SqlTexto(PathO.ToString), "','", SqlTexto(Nomdinamico), "','", SqlTexto(Name_Config), "','", SqlTexto(PathPerfil), "',", sqlD, ")"}
 
                                 RutaQuery = String.Concat(str5)

@@ -108,7 +108,7 @@ Public Class Class_Config
                         Inf_Cliente(NoUsuarios).Nombre_Config = Usuario_Guardado(0)
                         Inf_Cliente(NoUsuarios).Tipo_usuario = CInt(Usuario_Guardado(1))
                         Inf_Cliente(NoUsuarios).Usuario = Usuario_Guardado(2)
-                        Inf_Cliente(NoUsuarios).Password = Usuario_Guardado(3)
+                        Inf_Cliente(NoUsuarios).Password = LeerClave(Usuario_Guardado(3))
                         Inf_Descarga(NoUsuarios).Path_DownloadFile = Usuario_Guardado(4)
                         If Usuario_Guardado(5) = "1" Then
                             Inf_Descarga(NoUsuarios).Ordenarx.RFC_NoEmisor = True
@@ -298,7 +298,7 @@ Public Class Class_Config
             ConfigLine = Datos.Nombre_Perfil & Sep
             ConfigLine = ConfigLine & Datos.Tipo_Usuario & Sep
             ConfigLine = ConfigLine & Datos.Usuario & Sep
-            ConfigLine = ConfigLine & Datos.Password & Sep
+            ConfigLine = ConfigLine & ProtegerClave(Datos.Password) & Sep
             ConfigLine = ConfigLine & Datos.path_descarga & Sep
             ConfigLine = ConfigLine & Datos.O_RFC & Sep
             ConfigLine = ConfigLine & Datos.O_Transaccion & Sep
@@ -724,7 +724,7 @@ Public Class Class_Config
             PrintLine(21, EPuertoMail & " " & MAIL.Puerto)
             PrintLine(21, EAutentificacion & " " & MAIL.Autenticacion)
             PrintLine(21, EUsuario & " " & MAIL.Usuario_Email)
-            PrintLine(21, EPassword & " " & MAIL.Password_Email)
+            PrintLine(21, EPassword & " " & ProtegerClave(MAIL.Password_Email))
             PrintLine(21, EMail & " " & MAIL.Cuenta_Correo_Administrador)
             FileClose(21)
 
@@ -802,7 +802,7 @@ Public Class Class_Config
                         Linea = ""
                     Case 5
                         Linea = Replace(Linea, EPassword, "")
-                        MAIL.Password_Email = Trim(Linea)
+                        MAIL.Password_Email = LeerClave(Trim(Linea))
                         Linea = ""
                     Case 6
                         Linea = Replace(Linea, EMail, "")
@@ -835,6 +835,27 @@ Public Class Class_Config
         Catch ex As Exception
             LeerUrlWebServices = "http://webservice.example/WS_VB_MTOM/Service.asmx"
     
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' A password as the settings files and the database keep it: protected for the current user
+    ''' (DPAPI) and written as Base64.
+    ''' </summary>
+    Public Shared Function ProtegerClave(ByVal Clave As String) As String
+        If String.IsNullOrEmpty(Clave) Then Return Clave
+        Return Convert.ToBase64String(Security.Cryptography.ProtectedData.Protect(Text.Encoding.UTF8.GetBytes(Clave), Nothing, Security.Cryptography.DataProtectionScope.CurrentUser))
+    End Function
+
+    ''' <summary>
+    ''' Undoes ProtegerClave. A value that is not a protected one, as in files saved before, is the
+    ''' password itself.
+    ''' </summary>
+    Public Shared Function LeerClave(ByVal Guardada As String) As String
+        Try
+            Return Text.Encoding.UTF8.GetString(Security.Cryptography.ProtectedData.Unprotect(Convert.FromBase64String(Guardada), Nothing, Security.Cryptography.DataProtectionScope.CurrentUser))
+        Catch ex As Exception
+            Return Guardada
         End Try
     End Function
 

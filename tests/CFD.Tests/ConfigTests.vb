@@ -25,6 +25,14 @@ Public Class ConfigTests
         Assert.False(Todo.C_Archivos(0).Factura.txt)
         Assert.True(Todo.C_Archivos(0).Nota_Credito.Todos)
         Assert.True(Todo.C_Archivos(0).Comenta.txt)
+
+        ' The password is not kept as typed; a file saved with it as typed still reads.
+        Dim Archivo As String = IO.Path.Combine(General.PathConfig, General.NameConfig)
+        Dim Campos() As String = IO.File.ReadAllText(Archivo).Split("|"c)
+        Assert.NotEqual("clave1", Campos(3))
+        Campos(3) = "clave1"
+        IO.File.WriteAllText(Archivo, String.Join("|", Campos))
+        Assert.Equal("clave1", Leer().C_Cliente(0).Password)
     End Sub
 
     <Fact>
@@ -146,6 +154,7 @@ Public Class ConfigTests
         Dim Mail As New Class_Config.Config_Email With {.Servidor = "smtp.empresa.com", .Puerto = "587", .Autenticacion = True,
             .Usuario_Email = "avisos", .Password_Email = "secreto", .Cuenta_Correo_Administrador = "admin@empresa.com.mx"}
         Assert.True(Class_Config.Config_eMAILGuardar(Mail, Msg), Msg)
+        Assert.DoesNotContain("secreto", IO.File.ReadAllText(IO.Path.Combine(General.PathConfig, General.NameConfig_eMAIL)))
         Dim Leido As New Class_Config.Config_Email
         Assert.True(Class_Config.Config_eMAIL_Leer(Leido, Msg), Msg)
         Assert.Equal("smtp.empresa.com", Leido.Servidor)

@@ -38,6 +38,7 @@ Public Class DBTests
         BaseNueva()
         Dim Msg As String = ""
         Assert.True(Class_DB.Guardando_No_ActualizadosBD("PDF", "D3", "XAXX010101000", Usuario(), "Matriz", "/tmp/destino/", "A_10_D3.PDF", Msg), Msg)
+        Assert.Equal(0, Contar("Select count(1) from NoActualizados where Pass = 'clave''1'"))
         Dim Actualizar() As Class_Actualizar_Descargados = Nothing
         Dim Total As Integer
         Assert.True(Class_DB.EjecutaQuerySelectActualiza("Select iddoc,rfc_receptor,formato,PathD,NombreA from NoActualizados Where perfil= 'Matriz'", Actualizar, Total, Msg), Msg)

@@ -98,6 +98,7 @@ Public Class DescargaTests
             Assert.False(IO.File.Exists(Carpeta & "XML/A_101_XAXX010101000_F001.XML"))
             Assert.Equal(1, Contar("Select count(1) from NoDescargados where IdDocto='F001' and Formato='TXT' and Descargado = false"))
             Assert.Equal(1, Contar("Select count(1) from NoDescargados"))
+            Assert.Equal(0, Contar("Select count(1) from NoDescargados where Pas = 'clave1'"))
             Assert.DoesNotContain("F001|XAXX010101000|XML", Ws.Leidos())
 
             Ws.Archivo("F001.TXT") : Ws.Archivo("F001.XML")
