@@ -17,6 +17,7 @@ Public Class CFDMain
     Private Sub AcercaDeCFDTOTALToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AcercaDeCFDTOTALToolStripMenuItem.Click
         Dim Acercade As New Acercade()
         Acercade.ShowDialog()
+        Acercade.Dispose()
     End Sub
 
     Private Sub CFDMain_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -24,10 +25,12 @@ Public Class CFDMain
     End Sub
 
     ''' <summary>
-    ''' Closing the window is always cancelled: the form is only hidden and the tray icon shown. The
-    ''' process exits through the Salir items or the End call in CFDMain_Load.
+    ''' Closing the window is cancelled: the form is only hidden and the tray icon shown. The process
+    ''' exits through the Salir items, the End call in CFDMain_Load, or when Windows shuts down or
+    ''' the user logs off.
     ''' </summary>
     Private Sub CFDMain_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason = CloseReason.WindowsShutDown Then Exit Sub
         e.Cancel = True
         Me.Visible = False
         NIcono.Visible = True
@@ -621,7 +624,9 @@ Public Class CFDMain
 
         End If
         ToolbarLabel.Text = Msg_Estatus
+        Dim Anterior As Icon = NIcono.Icon
         NIcono.Icon = Icono
+        If Not Anterior Is Nothing Then Anterior.Dispose()
         NIcono.Text = Msg_Estatus
 
         ' Re-applying the buttons here also starts, stops or resets the timer according to the
@@ -693,7 +698,7 @@ Public Class CFDMain
         ''Variables de cálculo de minutos
         Dim per As Integer = 60
         Dim Residuo As Integer, ResDos As Integer
-        If Tregistros > per Then
+        If Tregistros >= per Then
             '' Calculando nuestro Segundos del reloj.
             Residuo = Tregistros Mod per
             If Residuo >= 0 And Residuo <= 9 Then
@@ -878,7 +883,9 @@ Public Class CFDMain
             ' The icon file is resolved against the current working directory, not the executable
             ' folder.
             Dim Icono As Icon = New Icon("Activo.ico")
+            Dim Anterior As Icon = NIcono.Icon
             NIcono.Icon = Icono : NIcono.Text = "Ejecutando..."
+            If Not Anterior Is Nothing Then Anterior.Dispose()
 
             Iniciar_consulta()
             ' A manual download also restarts the scheduled countdown from zero.

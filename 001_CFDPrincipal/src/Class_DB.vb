@@ -86,6 +86,7 @@ Public Class Class_DB
         Try
             Query = ""
             Query = "'Insert into " & name_db & " (perfil,IdDocto, Serie,Folio,RFC_Receptor, NoEmisor,FechaDocto,Fechaproceso,Monto,TipoTransaccion,TipoEnvio,Xml,pdf,txt,Path,NameFile,PathO,referencia) values (" & cm & TextoSQL(TextoSQL(Perfil)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.IdDocto)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.Serie)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.Folio)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.RFC_Receptor)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.NoEmisor)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.FechaDocto)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.FechaProceso)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.Monto)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.TipoTransaccion)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.TipoEnvio)) & cm & cc & Respuesta_WS.Formato.xml & cc & Respuesta_WS.Formato.Pdf & cc & Respuesta_WS.Formato.txt & cc & cm & TextoSQL(TextoSQL(RutaD)) & ccom & TextoSQL(TextoSQL(NombreA)) & ccom & TextoSQL(TextoSQL(RutaO)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.Referencia)) & cm & ")'"
+            Generando_InsertNoDescargados = True
         Catch ex As Exception
 
         End Try
@@ -107,6 +108,7 @@ Public Class Class_DB
             End If
             Return True
         Catch ex As Exception
+            msg = ex.Message
             Return False
         End Try
     End Function
@@ -276,6 +278,8 @@ Public Class Class_DB
             resp.Close()
             If Conexion.State = ConnectionState.Open Then Conexion.Close()
         Catch ex As Exception
+            If Not resp Is Nothing Then resp.Close()
+            If Not Conexion Is Nothing AndAlso Conexion.State = ConnectionState.Open Then Conexion.Close()
             T_Registros = i - 1
             Resultado = False
             Msg = ex.Message
@@ -315,6 +319,8 @@ Public Class Class_DB
             resp.Close()
             If Conexion.State = ConnectionState.Open Then Conexion.Close()
         Catch ex As Exception
+            If Not resp Is Nothing Then resp.Close()
+            If Not Conexion Is Nothing AndAlso Conexion.State = ConnectionState.Open Then Conexion.Close()
             T_Registros = i - 1
             Resultado = False
             Msg = ex.Message
@@ -352,6 +358,8 @@ Public Class Class_DB
             resp.Close()
             If Conexion.State = ConnectionState.Open Then Conexion.Close()
         Catch ex As Exception
+            If Not resp Is Nothing Then resp.Close()
+            If Not Conexion Is Nothing AndAlso Conexion.State = ConnectionState.Open Then Conexion.Close()
             T_Registros = i - 1
             Resultado = False
             Msg = ex.Message

@@ -56,6 +56,7 @@ Public Class Class_Principal
             FileClose(4)
 
         Catch ex As Exception
+            FileClose(4)
             Merr = Error_Estatus & ex.Message
             Return False
         End Try
@@ -148,7 +149,10 @@ Public Class Class_Principal
             PrintLine(52, Format(Now, "hh:mm:ss tt") & Sep_Log & linea)
             FileClose(52)
         Catch ex As Exception
+            FileClose(52)
+            Return False
         End Try
+        Return True
     End Function
     Public Shared Function Log_Descarga(ByVal Perfil As String, ByVal Accion As String, ByVal Archivo As String, ByVal Referencias As String, ByVal Status As String, ByVal Mensaje As String) As Boolean
         Try
@@ -158,11 +162,12 @@ Public Class Class_Principal
             CreaEstaCarpeta(Path_Log_Descarga)
             Log_Name = Format(Now, "ddMMyyyy") & ".log"
             ' This uses file number 52, the same as Log_App. Each function closes the number
-            ' before returning normally.
+            ' before returning, also when the write failed.
             FileOpen(52, Path_Log_Descarga & "\" & Log_Name, OpenMode.Append)
             PrintLine(52, Format(Now, "hh:mm:ss tt") & Sep_Log & linea)
             FileClose(52)
         Catch ex As Exception
+            FileClose(52)
             Dim msge As String = "Error al Escribir log verifique, que exista la siguiente ruta " & PathLog_App & ex.Message
             Return False
         End Try

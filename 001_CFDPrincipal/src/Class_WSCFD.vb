@@ -317,6 +317,9 @@ Public Class Class_WSCFD
                                     Log_App("", "Enviar mail", "", "Depurar log", "Ok", "")
                                 End If
                             End If
+                            ' What was sent is not sent again by the next pass of this profile.
+                            cadena1 = ""
+                            Err_Mail = False
                         End If
                     Next 'i
                 End If
@@ -678,6 +681,7 @@ Public Class Class_WSCFD
                                 archivo.Close()
                                 BDWs = True
                             Catch myException
+                                msg = "Error al escribir comentario en disco. " & myException.Message
                                 BDWs = False
                             End Try
                         End If
@@ -1117,8 +1121,9 @@ Public Class Class_WSCFD
                 Intento = 6
             End While
 
-            Msg = "Actualizacion con exito"
-            Return True
+            ' Only a call that threw gets here.
+            Msg = MSgE
+            Return False
 
         Catch ex As Exception
             Msg = "Error al actualizar fechas desde la BD " & ex.Message
