@@ -29,9 +29,14 @@ Public Class Class_Email
             objEMail.AddRecipient("", Mail.Cuenta_Correo_Administrador, 1)
             objEMail.Subject = Asunto
             objEMail.BodyText = vBody.ToString
-            objEMail.Send()
+            ' Send returns 0 when the message went out, and the component's error status otherwise.
+            Dim Estado As Integer = objEMail.Send()
 
             objEMail = Nothing
+            If Estado <> 0 Then
+                msgE = "Error al enviar mail, estado " & Estado
+                Return False
+            End If
             Return True
         Catch ex As Exception
             msgE = "Error al enviar mail " + ex.Message + " " + ex.Source + " " + ex.ToString

@@ -163,6 +163,10 @@ Public Class ConfigTests
         Assert.Equal("avisos", Leido.Usuario_Email)
         Assert.Equal("secreto", Leido.Password_Email)
         Assert.Equal("admin@empresa.com.mx", Leido.Cuenta_Correo_Administrador)
+
+        ' The component's refusal (its licence check) is a failure, not a sent mail.
+        Assert.False(Class_Email.EnviarMailC(Leido, "Prueba", "Texto", Msg))
+        Assert.StartsWith("Error al enviar mail", Msg)
     End Sub
 
     <Fact>
