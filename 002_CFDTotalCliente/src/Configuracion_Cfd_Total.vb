@@ -682,7 +682,7 @@ Public Class Configuracion_Cfd_Total
             MsgBox(Mensaje, MsgBoxStyle.Information, "Error en la configuración del proxy")
             Exit Sub
         End If
-        If 4294967296 < Val(txtProxyPuerto.Text) Or 0 > Val(txtProxyPuerto.Text) Then
+        If 65535 < Val(txtProxyPuerto.Text) Or 0 > Val(txtProxyPuerto.Text) Then
             Mensaje = "El puerto del proxy no es válido."
             MsgBox(Mensaje, MsgBoxStyle.Information, "Error en la configuración del proxy")
             Exit Sub

@@ -53,6 +53,15 @@ Public Class ConfigTests
         Assert.Equal("usuario.proxy", Leido.Usuario_Credential)
         Assert.Equal("clave|ñ 2", Leido.Password_Credential)
         Assert.Equal("", Leido.Dominio_Credential)
+
+        ' The Proxy tab refuses a port above 65535 and keeps the saved settings.
+        Using Ventana As New Configuracion_Cfd_Total
+            Ventana.txtProxyServidor.Text = "127.0.0.1" : Ventana.txtProxyPuerto.Text = "3000000000"
+            Ventana.txtUsuarioD.Text = "usuario.proxy" : Ventana.txtPassD.Text = "clave"
+            Assert.Equal({"Error en la configuración del proxy"}, Mensajes(Sub() Clic(Ventana.CmdGuardarProxy)))
+        End Using
+        Assert.True(Class_Config.Config_proxy_Leer(Leido, Msg), Msg)
+        Assert.Equal(8888, Leido.Puerto_WebProxy)
     End Sub
 
     Private Shared Function Leer() As Class_Config.Class_TodoConfig

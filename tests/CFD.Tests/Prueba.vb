@@ -49,6 +49,29 @@ Public Module Prueba
             .Formato = New ClassFormato_cliente With {.xml = True, .Pdf = True, .txt = False}}
     End Function
 
+    ''' <summary>
+    ''' Runs Accion, closing each message box it shows; gives the boxes' titles.
+    ''' </summary>
+    Public Function Mensajes(ByVal Accion As Action) As List(Of String)
+        Dim Titulos As New List(Of String)
+        Using Reloj As New Timer With {.Interval = 100}
+            AddHandler Reloj.Tick, Sub()
+                                       For Each Caja As Form In Application.OpenForms.Cast(Of Form)().Where(Function(F) F.GetType().Name = "MessageBoxForm").ToList()
+                                           Titulos.Add(Caja.Text)
+                                           Caja.Close()
+                                       Next
+                                   End Sub
+            Reloj.Start()
+            Accion()
+        End Using
+        Return Titulos
+    End Function
+
+    ''' <summary>A click on a button of a form that is not shown.</summary>
+    Public Sub Clic(ByVal Boton As Button)
+        GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Boton, {EventArgs.Empty})
+    End Sub
+
     Public Function Usuario() As CFDWEB.ClassUsuario
         Return New CFDWEB.ClassUsuario With {.TipoUsuario = 1, .Usuario = "usuario1", .Password = "clave'1"}
     End Function
