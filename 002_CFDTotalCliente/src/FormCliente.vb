@@ -222,8 +222,9 @@ Public Class FormCliente
                 TSStatusNuevaConfiguracion.ForeColor = Color.Black
                 TSStatusNuevaConfiguracion.Text = "Seleccione ruta de descarga..."
             Case "F"
-                ' BDescarga ends True if any checkbox read below is checked, including CFDi and
-                ' Nómina. CmbSigArcDes_Click and sub_nextwin refuse to save while it is False.
+                ' BDescarga ends True if any file format read below is checked; CFDi and Nómina
+                ' choose the family and count for nothing here. CmbSigArcDes_Click and sub_nextwin
+                ' refuse to save while it is False.
                 BDescarga = False
                 ' Factura is "1" only when TXT, PDF and XML are all checked. For example, TXT+PDF
                 ' without XML gives Factura "0", F_Txt "1", F_Pdf "1", F_Xml "0". NCredito and
@@ -338,7 +339,6 @@ Public Class FormCliente
                 'Descargar Nomina y cfdi
                 If chkCFDi.Checked = True And chkNomina.Checked = True Then
                     Nueva_Config.vDescargaFam = "1"
-                    BDescarga = True
                 Else
                     Nueva_Config.vDescargaFam = "0"
                 End If
@@ -348,7 +348,6 @@ Public Class FormCliente
                     ' This overwrites the values Tercergroup("F") stored from the same two
                     ' checkboxes, so the last forward pass decides.
                     Nueva_Config.vDownCFDi = "1"
-                    BDescarga = True
                 Else
                     Nueva_Config.vDownCFDi = "0"
                 End If
@@ -357,7 +356,6 @@ Public Class FormCliente
                 'Descargar nomina
                 If chkNomina.Checked = True Then
                     Nueva_Config.vDownNomina = "1"
-                    BDescarga = True
                 Else
                     Nueva_Config.vDownNomina = "0"
                 End If
@@ -422,9 +420,10 @@ Public Class FormCliente
 
         ' ChkRFCNo and ChkRFCEmisor sit at the same point (12, 20), so only one of them may be
         ' visible. Emisor shows RFC Receptor, and Receptor shows RFC Emisor and hides Nómina. A
-        ' hidden box keeps its check state.
+        ' hidden RFC box keeps its check state; Nómina was cleared when Receptor was chosen.
         If Tipo_usuario = "1" Then
             ChkRFCEmisor.Visible = False
+            ChkRFCNo.Visible = True
             ChkRFCNo.Enabled = True
             chkNomina.Visible = True
             chkNomina.Enabled = True
@@ -642,10 +641,11 @@ Public Class FormCliente
                 Exit Sub
             End If
 
-            ' A False result here is only logged, and the form still closes with Fin_Correcto
-            ' True.
+            ' A False result is logged and shown, and the form stays open with Fin_Correcto False.
             If Buscar_LineaConfig(Nueva_Config, dat, msx) = False Then
                 Configuracion_Cfd_Total.Log_App("", "Buscando configuración(es)", "", "Eliminar", "Fallo", msx)
+                MsgBox(" Error al guardar la configuración usuario " & msx, MsgBoxStyle.Information, "Error configuración usuario ")
+                Exit Sub
             End If
 
         End If
@@ -701,10 +701,11 @@ Public Class FormCliente
 
     Private Sub CmbTipoUsuario_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbTipoUsuario.SelectedIndexChanged
         ' Text equals the selected item because the list is DropDownList. Receptor profiles cannot
-        ' choose Nómina.
+        ' choose Nómina, so the hidden box is cleared too.
         If Me.CmbTipoUsuario.Text.ToUpper = "RECEPTOR" Then
             chkCFDi.Visible = True
             chkNomina.Visible = False
+            chkNomina.Checked = False
         Else
             chkCFDi.Visible = True
             chkNomina.Visible = True
@@ -750,6 +751,8 @@ Public Class FormCliente
 
             If Buscar_LineaConfig(Nueva_Config, dat, msx) = False Then
                 Configuracion_Cfd_Total.Log_App("", "Buscando configuración(es)", "", "Eliminar", "Fallo", msx)
+                MsgBox(" Error al guardar la configuración usuario " & msx, MsgBoxStyle.Information, "Error configuración usuario ")
+                Exit Sub
             End If
 
         End If
