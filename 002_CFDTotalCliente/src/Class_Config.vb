@@ -261,8 +261,8 @@ Public Class Class_Config
                                 Inf_Archivos(NoUsuarios).Respuestas.txt = True
                             End If
                         End If
+                        NoUsuarios = NoUsuarios + 1
                     End If
-                    NoUsuarios = NoUsuarios + 1
                 End While
                 FileClose(1)
 

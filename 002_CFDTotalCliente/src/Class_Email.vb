@@ -155,8 +155,8 @@ Public Class Class_Email
 
     '================================================================================
     Public Shared Function EXTisOK(ByVal sEXT As String) As Boolean
-        ' Accepts the extension when ".EXT" occurs anywhere in the dot-joined list. This is a
-        ' substring test, so a one-letter extension such as C matches inside .COM.
+        ' Accepts the extension when ".EXT." occurs in the dot-joined list closed by a dot, so only
+        ' a whole entry matches: a one-letter extension such as C or an empty one does not.
         Dim strDOM1 As String = ""
         Dim Posicion1 As Long = 0
         Dim blnOK As Boolean = False
@@ -184,7 +184,7 @@ Public Class Class_Email
         ' The list is upper-cased too, so a mixed-case entry like .As still matches.
         strDOM1 = UCase(strDOM1)
 
-        If InStr(1, strDOM1, sEXT) <> 0 Then
+        If InStr(1, strDOM1 & ".", sEXT & ".") <> 0 Then
             blnOK = True
         End If
         Return blnOK

@@ -528,8 +528,8 @@ Public Class Configuracion_Cfd_Total
         Edit_User.BProxy = BP_Proxy
         If BP_Proxy Then Edit_User.Config_ProxyC = Config_Proxy
         Edit_User.Text = "Editar Configuración (" & Cmb_Perfil.SelectedItem & ")"
-        Edit_User.GB_Usuario.Top = Edit_User.GB_Ins.Location.X
-        Edit_User.GB_Usuario.Left = Edit_User.GB_Ins.Location.Y
+        Edit_User.GB_Usuario.Top = Edit_User.GB_Ins.Location.Y
+        Edit_User.GB_Usuario.Left = Edit_User.GB_Ins.Location.X
         Edit_User.txtName_Config.Text = Cmb_Perfil.SelectedItem
         Edit_User.CmbTipoUsuario.Text = txt_Tipo_Usuario.Text
         Edit_User.txtUsuario.Text = TXT_Usuario.Text
@@ -647,7 +647,7 @@ Public Class Configuracion_Cfd_Total
             PrintLine(52, Format(Now, "hh:mm:ss tt") & Sep_Log & Data)
             FileClose(52)
         Catch ex As Exception
-
+            FileClose(52)
         End Try
     End Function
     'Valida la entrada de datos para el mail

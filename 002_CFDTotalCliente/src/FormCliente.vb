@@ -41,10 +41,10 @@ Public Class FormCliente
         GB_Ins.Visible = False
         GB_Nconfig.Visible = True
 
-        ' The next panel gets its Top from the current panel's Location.X and its Left from
-        ' Location.Y. For GB_Ins at (10, 6), this puts GB_Nconfig at Left 6, Top 10.
-        GB_Nconfig.Top = GB_Ins.Location.X
-        GB_Nconfig.Left = GB_Ins.Location.Y
+        ' The next panel takes the current panel's place, so every step sits at GB_Ins's corner.
+        ' For GB_Ins at (10, 6), this puts GB_Nconfig at Left 10, Top 6.
+        GB_Nconfig.Top = GB_Ins.Location.Y
+        GB_Nconfig.Left = GB_Ins.Location.X
 
         TSStatusNuevaConfiguracion.ForeColor = Color.Black
         TSStatusNuevaConfiguracion.Text = "Asignando nombre..."
@@ -91,8 +91,8 @@ Public Class FormCliente
         Select Case Opcion
             Case "B"
                 GB_Ins.Visible = True
-                GB_Ins.Top = GB_Nconfig.Location.X
-                GB_Ins.Left = GB_Nconfig.Location.Y
+                GB_Ins.Top = GB_Nconfig.Location.Y
+                GB_Ins.Left = GB_Nconfig.Location.X
                 Nueva_Config.Nombre_Perfil = ""
                 TSStatusNuevaConfiguracion.ForeColor = Color.Black
                 TSStatusNuevaConfiguracion.Text = ""
@@ -104,8 +104,8 @@ Public Class FormCliente
                 ' CmbTipoUsuario_SelectedIndexChanged then runs if the index changed.
                 CmbTipoUsuario.SelectedIndex = 0
                 GB_Usuario.Visible = True
-                GB_Usuario.Top = GB_Nconfig.Location.X
-                GB_Usuario.Left = GB_Nconfig.Location.Y
+                GB_Usuario.Top = GB_Nconfig.Location.Y
+                GB_Usuario.Left = GB_Nconfig.Location.X
         End Select
     End Function
 
@@ -121,17 +121,16 @@ Public Class FormCliente
                 Nueva_Config.Usuario = ""
                 Nueva_Config.Password = ""
                 GB_Nconfig.Visible = True
-                GB_Nconfig.Top = GB_Usuario.Location.X
-                GB_Nconfig.Left = GB_Usuario.Location.Y
+                GB_Nconfig.Top = GB_Usuario.Location.Y
+                GB_Nconfig.Left = GB_Usuario.Location.X
                 TSStatusNuevaConfiguracion.ForeColor = Color.Black
                 TSStatusNuevaConfiguracion.Text = "Asignando nombre..."
 
             Case "F"
                 Nueva_Config.Tipo_Usuario = Tipo_usuario
-                Nueva_Config.Usuario = txtUsuario.Text
-                ' The password is stored as typed, while the service check above used the trimmed
-                ' value.
-                Nueva_Config.Password = txtPassword.Text
+                ' The user and password are stored trimmed, as the service check above used them.
+                Nueva_Config.Usuario = Trim(txtUsuario.Text)
+                Nueva_Config.Password = Trim(txtPassword.Text)
 
                 If chkActivo.Checked = True Then
                     Nueva_Config.vActivo = "1"
@@ -152,8 +151,8 @@ Public Class FormCliente
                 End If
 
                 GB_ConfigRutas.Visible = True
-                GB_ConfigRutas.Top = GB_Usuario.Location.X
-                GB_ConfigRutas.Left = GB_Usuario.Location.Y
+                GB_ConfigRutas.Top = GB_Usuario.Location.Y
+                GB_ConfigRutas.Left = GB_Usuario.Location.X
                 TSStatusNuevaConfiguracion.ForeColor = Color.Black
                 TSStatusNuevaConfiguracion.Text = "Seleccione ruta de descarga..."
 
@@ -178,8 +177,8 @@ Public Class FormCliente
                 Nueva_Config.O_Formato = ""
                 Nueva_Config.O_Referencia = ""
                 GB_Usuario.Visible = True
-                GB_Usuario.Top = GB_ConfigRutas.Location.X
-                GB_Usuario.Left = GB_ConfigRutas.Location.Y
+                GB_Usuario.Top = GB_ConfigRutas.Location.Y
+                GB_Usuario.Left = GB_ConfigRutas.Location.X
 
 
             Case "F"
@@ -200,8 +199,8 @@ Public Class FormCliente
                 End If
 
                 GB_DownloadFile.Visible = True
-                GB_DownloadFile.Top = GB_ConfigRutas.Location.X
-                GB_DownloadFile.Left = GB_ConfigRutas.Location.Y
+                GB_DownloadFile.Top = GB_ConfigRutas.Location.Y
+                GB_DownloadFile.Left = GB_ConfigRutas.Location.X
                 TSStatusNuevaConfiguracion.ForeColor = Color.Black
                 TSStatusNuevaConfiguracion.Text = "Formatos a descargar..."
         End Select
@@ -217,8 +216,8 @@ Public Class FormCliente
             Case "B"
                 GB_DownloadFile.Visible = False
                 GB_ConfigRutas.Visible = True
-                GB_ConfigRutas.Top = GB_DownloadFile.Location.X
-                GB_ConfigRutas.Left = GB_DownloadFile.Location.Y
+                GB_ConfigRutas.Top = GB_DownloadFile.Location.Y
+                GB_ConfigRutas.Left = GB_DownloadFile.Location.X
                 TSStatusNuevaConfiguracion.ForeColor = Color.Black
                 TSStatusNuevaConfiguracion.Text = "Seleccione ruta de descarga..."
             Case "F"
