@@ -58,7 +58,7 @@ Public Class CFDMain
         ' The temporary download folder is created before any configuration is read.
         CreaEstaCarpeta(Path_Descarga_Temp)
         If Inicio_Configs(msg) = False Then
-            If Escribir_Estatus(0, msg) = False Then Log_App("", "Escribir estatus", "", "Cargar aplicación", "Fallo", msg)
+            If Escribir_Estatus(Status_App.Detenido, msg) = False Then Log_App("", "Escribir estatus", "", "Cargar aplicación", "Fallo", msg)
             Cambio_Status(Status_TSS)
             If Bandera_CEmail = True Then
                 Msg_Mail = ""
@@ -75,7 +75,7 @@ Public Class CFDMain
             If Bandera_CGeneral = True Then
                 If Depurar_log(Config_g.Path_Log_App & "\App", Config_g.Dias_Historial, msg) = False Then
                     Log_App("", "Depurar log", "", "Ciclos", "Fallo", msg)
-                    If Escribir_Estatus(0, msg) = False Then Log_App("", "Depurar log", "", "Escribir estatus", "Fallo", msg)
+                    If Escribir_Estatus(Status_App.Detenido, msg) = False Then Log_App("", "Depurar log", "", "Escribir estatus", "Fallo", msg)
                     Cambio_Status(Status_TSS)
                     If Bandera_CEmail = True Then
                         Msg_S = ""
@@ -89,7 +89,7 @@ Public Class CFDMain
 
                 If Depurar_log(Config_g.Path_Log_App & "\Descarga", Config_g.Dias_Historial, msg) = False Then
                     Log_App("", "Depurar log", "", "Ciclos", "Fallo", msg)
-                    If Escribir_Estatus(0, msg) = False Then Log_App("", "Depurar log", "", "Escribir estatus", "Fallo", msg)
+                    If Escribir_Estatus(Status_App.Detenido, msg) = False Then Log_App("", "Depurar log", "", "Escribir estatus", "Fallo", msg)
                     Cambio_Status(Status_TSS)
                     If Bandera_CEmail = True Then
                         Msg_Mail = ""
@@ -181,13 +181,13 @@ Public Class CFDMain
         Try
 
             ' A failed read forces the stopped status so no cycle runs with a missing user list.
-            If Class_Config.LeerConfigUsuarios_CFD(Msg, Config_Usuarios) = False Then Class_Principal.Escribir_Estatus(0, Msg) : Cambio_Status(Status_TSS) : Return False
+            If Class_Config.LeerConfigUsuarios_CFD(Msg, Config_Usuarios) = False Then Class_Principal.Escribir_Estatus(Status_App.Detenido, Msg) : Cambio_Status(Status_TSS) : Return False
             Total_Usuarios = Class_Config.Cantidad_usuarios
 
             ' A count of -1 forces status 0 and shows EBandera_Usuarios, yet the function still
             ' returns True. Inicio_Configs then decides Bandera_CUsuario from Msg.
             If Total_Usuarios = -1 Then
-                Class_Principal.Escribir_Estatus(0, Msg)
+                Class_Principal.Escribir_Estatus(Status_App.Detenido, Msg)
                 Cambio_Status(Status_TSS)
                 Class_Principal.Log_App("", "Cargando configuración de usuario", "", "Inicio_usuario", "Ok", Msg)
                 Class_Principal.VerInfo(1, ListBox1, EBandera_Usuarios)
@@ -219,7 +219,7 @@ Public Class CFDMain
             ' Leyendo configuración general
             If Class_Config.Config_General_Leer(Config_g, Msg) = False Then
                 ' Error al leer la configuración general
-                Class_Principal.Escribir_Estatus(0, Msg)
+                Class_Principal.Escribir_Estatus(Status_App.Detenido, Msg)
                 Cambio_Status(Status_TSS)
                 MsgBox(Msg, vbOKOnly + vbExclamation, "Configuración general")
                 Return False
@@ -245,7 +245,7 @@ Public Class CFDMain
             PathLog_App = Class_Principal.Path_Form_P & "\App"
             Path_Log_Descarga = Class_Principal.Path_Form_P & "\Descarga"
             Msg = EInicio_General & ex.Message
-            Class_Principal.Escribir_Estatus(0, Msg)
+            Class_Principal.Escribir_Estatus(Status_App.Detenido, Msg)
 
             Return False
         End Try
@@ -258,7 +258,7 @@ Public Class CFDMain
             ' returns True.
             If File.Exists(Class_Config.Path_A.PathConfig & Class_Config.Path_A.NameConfig_eMAIL) Then
                 If Class_Config.Config_eMAIL_Leer(Config_E, msg) = False Then
-                    Class_Principal.Escribir_Estatus(0, msg)
+                    Class_Principal.Escribir_Estatus(Status_App.Detenido, msg)
                     Cambio_Status(Status_TSS)
                     MsgBox(msg, vbOKOnly + vbInformation, "Configuración General")
                     Bandera_CEmail = False
@@ -283,7 +283,7 @@ Public Class CFDMain
             ' port 0 so no values from an earlier load survive a reload.
             If File.Exists(Class_Config.Path_A.PathConfig & Class_Config.Path_A.NameConfig_proxy) Then
                 If Class_Config.Config_proxy_Leer(Config_P, msg) = False Then
-                    Class_Principal.Escribir_Estatus(0, msg)
+                    Class_Principal.Escribir_Estatus(Status_App.Detenido, msg)
                     Cambio_Status(Status_TSS)
                     MsgBox(msg, vbOKOnly + vbInformation, "Configuración General")
                     Bandera_CProxy = False
@@ -335,7 +335,7 @@ Public Class CFDMain
         ' A running application is paused while a settings dialog is open so no cycle fires during
         ' editing. If the pause cannot be written, the dialog is not opened.
         If Bandera_Star = True Then
-            If Class_Principal.Escribir_Estatus(2, Msg) = False Then
+            If Class_Principal.Escribir_Estatus(Status_App.Pausa, Msg) = False Then
                 Log_App("", "Pausando aplicación", "", "AltaDeClienteToolStripMenuItem_Click", "Fallo", Msg)
                 MsgBox("No se puede cambiar el estado de la aplicación.", vbInformation + vbOKOnly, "Alta configuración")
                 Exit Sub : Else : Class_Principal.Log_App("", "Pausando aplicación", "", "AltaDeClienteToolStripMenuItem_Click", "Ok", "")
@@ -356,7 +356,7 @@ Public Class CFDMain
         ' Only this dialog resumes afterwards. The other settings dialogs leave the application
         ' paused until the user starts it again.
         If Estado = True Then
-            If Class_Principal.Escribir_Estatus(1, Msg) = False Then Log_App("", "Iniciando aplicación", "", "AltaDeClienteToolStripMenuItem_Click", "Fallo", Msg) : Else : Log_App("", "Iniciando aplicación", "", "AltaDeClienteToolStripMenuItem_Click", "Ok", "")
+            If Class_Principal.Escribir_Estatus(Status_App.Activo, Msg) = False Then Log_App("", "Iniciando aplicación", "", "AltaDeClienteToolStripMenuItem_Click", "Fallo", Msg) : Else : Log_App("", "Iniciando aplicación", "", "AltaDeClienteToolStripMenuItem_Click", "Ok", "")
             Cambio_Status(Status_TSS)
         End If
     End Sub
@@ -423,7 +423,7 @@ Public Class CFDMain
                     SolrazoInvoice.Visible = True
                     If Class_Principal.Depurar_log(PathLog_App, Config_g.Dias_Historial, msg) = False Then
                         Log_App("", "Depurar log", "", "Ciclos", "Fallo", msg)
-                        If Escribir_Estatus(0, msg) = False Then Log_App("", "Depurar log", "", "Escribir estatus", "Fallo", msg)
+                        If Escribir_Estatus(Status_App.Detenido, msg) = False Then Log_App("", "Depurar log", "", "Escribir estatus", "Fallo", msg)
                         Cambio_Status(Status_TSS)
                         If Bandera_CEmail = True Then
                             Msg_S = ""
@@ -436,7 +436,7 @@ Public Class CFDMain
                     End If
                     If Class_Principal.Depurar_log(Path_Log_Descarga, Config_g.Dias_Historial, msg) = False Then
                         Log_App("", "Depurar log", "", "Ciclos", "Fallo", msg)
-                        If Escribir_Estatus(0, msg) = False Then Log_App("", "Depurar log", "", "Escribir estatus", "Fallo", msg)
+                        If Escribir_Estatus(Status_App.Detenido, msg) = False Then Log_App("", "Depurar log", "", "Escribir estatus", "Fallo", msg)
                         Cambio_Status(Status_TSS)
                         If Bandera_CEmail = True Then
                             Msg_Mail = ""
@@ -466,7 +466,7 @@ Public Class CFDMain
                 ' length is measured from the end of the previous download. A download that failed
                 ' has stored the stopped status, and then the timer stays halted.
                 Segundos = 0
-                If Class_Principal.Leer_Estatus(Estado, msg) = True AndAlso Estado = 1 Then
+                If Class_Principal.Leer_Estatus(Estado, msg) = True AndAlso Estado = Status_App.Activo Then
                     TimerPrincipal.Start()
                     TimerPrincipal.Enabled = True
                 End If
@@ -489,19 +489,19 @@ Public Class CFDMain
             ' (Play, Detener and Descargar enabled). 3, 4, 5, -1 and any unlisted value disable
             ' every control, because the locals default to False.
             Select Case Status
-                Case 0
+                Case Status_App.Detenido
                     Play = True : Pausa = False : Detener = False : Ahora = True
-                Case 1
+                Case Status_App.Activo
                     Play = False : Pausa = True : Detener = True : Ahora = False : Timer = True
-                Case 2
+                Case Status_App.Pausa
                     Play = True : Pausa = False : Detener = True : Ahora = True : Timer = True
-                Case 3
+                Case Status_App.Config_General
                     Play = False : Pausa = False : Detener = False : Ahora = False
-                Case 4
+                Case Status_App.Config_Usuario
                     Play = False : Pausa = False : Detener = False : Ahora = False
-                Case 5
+                Case Status_App.Config_Email
                     Play = False : Pausa = False : Detener = False : Ahora = False
-                Case -1
+                Case Status_App.Invalid
                     Play = False : Pausa = False : Detener = False : Ahora = False
             End Select
             ' The toolbar, the Acción menu and the tray submenu are kept in step here. Any new
@@ -523,7 +523,7 @@ Public Class CFDMain
                 TimerPrincipal.Interval = Milis
                 ' On a Windows Forms timer, Stop sets Enabled back to False. So the paused state
                 ' ends with the timer halted even though it was just enabled.
-                If 2 = Status Then TimerPrincipal.Stop() Else TimerPrincipal.Start()
+                If Status_App.Pausa = Status Then TimerPrincipal.Stop() Else TimerPrincipal.Start()
             End If
 
         Catch ex As Exception
@@ -539,18 +539,18 @@ Public Class CFDMain
         ' forced to stopped.
         If Bandera_CUsuario = False Then
             MsgBox(EBandera_Usuarios, vbOKOnly + vbInformation, "Configuración usuario")
-            If Escribir_Estatus(0, Msg) = False Then Log_App("", "Escribir estatus", "", "Iniciar ejecución", "Fallo", Msg)
+            If Escribir_Estatus(Status_App.Detenido, Msg) = False Then Log_App("", "Escribir estatus", "", "Iniciar ejecución", "Fallo", Msg)
             Cambio_Status(Status_TSS)
             Exit Sub
         ElseIf Bandera_CGeneral = False Then
             MsgBox(EBandera_Configuracion, vbOKOnly + vbInformation, "Configuración general")
-            If Escribir_Estatus(0, Msg) = False Then Log_App("", "Escribir estatus", "", "Iniciar ejecución", "Fallo", Msg)
+            If Escribir_Estatus(Status_App.Detenido, Msg) = False Then Log_App("", "Escribir estatus", "", "Iniciar ejecución", "Fallo", Msg)
             Cambio_Status(Status_TSS)
             Exit Sub
         Else
             ' A failed write is not reported here. Cambio_Status below reads back whatever status
             ' is actually stored.
-            If Escribir_Estatus(1, Msg) = False Then
+            If Escribir_Estatus(Status_App.Activo, Msg) = False Then
             End If
             Cambio_Status(Status_TSS)
         End If
@@ -567,7 +567,7 @@ Public Class CFDMain
             ' A failed query leaves the application stopped (status 0) and mails the administrator
             ' when mail settings loaded.
             If Class_WSCFD.Principal_WS(Config_Usuarios, Total_Usuarios, Msg) = False Then
-                Escribir_Estatus(0, Msg)
+                Escribir_Estatus(Status_App.Detenido, Msg)
                 Cambio_Status(Status_TSS)
                 Log_App("", "Iniciar consulta", "", "Iniciar_consulta", "Fallo", Msg)
                 If Bandera_CEmail = True Then
@@ -617,7 +617,7 @@ Public Class CFDMain
         End If
         Log_App("", "Estatus de la aplicación", "", "Cambio_Status", "Ok", "El estado actual de la aplicación es " & Msg_Estatus)
 
-        If Estado > 2 Then
+        If Estado > Status_App.Pausa Then
             ToolbarLabel.ForeColor = Color.Black
         Else
             ToolbarLabel.ForeColor = Color.Black
@@ -639,7 +639,7 @@ Public Class CFDMain
 
     Private Sub TSPausa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSPausa.Click
         Dim Msg As String = ""
-        If Class_Principal.Escribir_Estatus(2, Msg) = False Then
+        If Class_Principal.Escribir_Estatus(Status_App.Pausa, Msg) = False Then
         End If
         Cambio_Status(Status_TSS)
         Exit Sub
@@ -647,7 +647,7 @@ Public Class CFDMain
 
     Private Sub TSDetener_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSDetener.Click
         Dim Msg As String = ""
-        If Class_Principal.Escribir_Estatus(0, Msg) = False Then
+        If Class_Principal.Escribir_Estatus(Status_App.Detenido, Msg) = False Then
         End If
         Cambio_Status(Status_TSS)
 
@@ -656,7 +656,7 @@ Public Class CFDMain
 
     Private Sub PausarToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PausarToolStripMenuItem.Click
         Dim Msg As String = ""
-        If Class_Principal.Escribir_Estatus(2, Msg) = False Then
+        If Class_Principal.Escribir_Estatus(Status_App.Pausa, Msg) = False Then
         End If
         Cambio_Status(Status_TSS)
         Exit Sub
@@ -665,7 +665,7 @@ Public Class CFDMain
 
     Private Sub DetenerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DetenerToolStripMenuItem.Click
         Dim Msg As String = ""
-        If Class_Principal.Escribir_Estatus(0, Msg) = False Then
+        If Class_Principal.Escribir_Estatus(Status_App.Detenido, Msg) = False Then
         End If
         Cambio_Status(Status_TSS)
 
@@ -675,14 +675,14 @@ Public Class CFDMain
         Dim Msg As String = ""
         If Bandera_CUsuario = False Then
             MsgBox(EBandera_Usuarios, vbOKOnly + vbInformation, "Configuración usuario")
-            If Escribir_Estatus(0, Msg) = False Then Log_App("", "Escribir estatus", "", "Iniciar ejecución", "Fallo", Msg)
+            If Escribir_Estatus(Status_App.Detenido, Msg) = False Then Log_App("", "Escribir estatus", "", "Iniciar ejecución", "Fallo", Msg)
             Exit Sub
         ElseIf Bandera_CGeneral = False Then
             MsgBox(EBandera_Configuracion, vbOKOnly + vbInformation, "Configuración general")
-            If Escribir_Estatus(0, Msg) = False Then Log_App("", "Escribir estatus", "", "Iniciar ejecución", "Fallo", Msg)
+            If Escribir_Estatus(Status_App.Detenido, Msg) = False Then Log_App("", "Escribir estatus", "", "Iniciar ejecución", "Fallo", Msg)
             Exit Sub
         Else
-            If Escribir_Estatus(1, Msg) = False Then
+            If Escribir_Estatus(Status_App.Activo, Msg) = False Then
             End If
             Cambio_Status(Status_TSS)
         End If
@@ -802,16 +802,16 @@ Public Class CFDMain
         Dim Msg As String = ""
         If Bandera_CUsuario = False Then
             MsgBox(EBandera_Usuarios, vbOKOnly + vbInformation, "Configuración usuario")
-            If Escribir_Estatus(0, Msg) = False Then Log_App("", "Escribir estatus", "", "Iniciar ejecución", "Fallo", Msg)
+            If Escribir_Estatus(Status_App.Detenido, Msg) = False Then Log_App("", "Escribir estatus", "", "Iniciar ejecución", "Fallo", Msg)
             Cambio_Status(Status_TSS)
             Exit Sub
         ElseIf Bandera_CGeneral = False Then
             MsgBox(EBandera_Configuracion, vbOKOnly + vbInformation, "Configuración general")
-            If Escribir_Estatus(0, Msg) = False Then Log_App("", "Escribir estatus", "", "Iniciar ejecución", "Fallo", Msg)
+            If Escribir_Estatus(Status_App.Detenido, Msg) = False Then Log_App("", "Escribir estatus", "", "Iniciar ejecución", "Fallo", Msg)
             Cambio_Status(Status_TSS)
             Exit Sub
         Else
-            If Escribir_Estatus(1, Msg) = False Then
+            If Escribir_Estatus(Status_App.Activo, Msg) = False Then
             End If
             Cambio_Status(Status_TSS)
         End If
@@ -819,7 +819,7 @@ Public Class CFDMain
 
     Private Sub DesactivarToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DesactivarToolStripMenuItem.Click
         Dim Msg As String = ""
-        If Class_Principal.Escribir_Estatus(0, Msg) = False Then
+        If Class_Principal.Escribir_Estatus(Status_App.Detenido, Msg) = False Then
         End If
         Cambio_Status(Status_TSS)
 
@@ -827,7 +827,7 @@ Public Class CFDMain
 
     Private Sub PausarToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PausarToolStripMenuItem1.Click
         Dim Msg As String = ""
-        If Class_Principal.Escribir_Estatus(2, Msg) = False Then
+        If Class_Principal.Escribir_Estatus(Status_App.Pausa, Msg) = False Then
         End If
         Cambio_Status(Status_TSS)
         Exit Sub
@@ -858,12 +858,12 @@ Public Class CFDMain
         Dim BS, BP, BSS, Bn As Boolean
         If Bandera_CUsuario = False Then
             MsgBox(EBandera_Usuarios, vbOKOnly + vbInformation, "Configuración usuario")
-            If Escribir_Estatus(0, Msg) = False Then Log_App("", "Escribir estatus", "", "Iniciar ejecución", "Fallo", Msg)
+            If Escribir_Estatus(Status_App.Detenido, Msg) = False Then Log_App("", "Escribir estatus", "", "Iniciar ejecución", "Fallo", Msg)
             Cambio_Status(Status_TSS)
             Exit Function
         ElseIf Bandera_CGeneral = False Then
             MsgBox(EBandera_Configuracion, vbOKOnly + vbInformation, "Configuración general")
-            If Escribir_Estatus(0, Msg) = False Then Log_App("", "Escribir estatus", "", "Iniciar ejecución", "Fallo", Msg)
+            If Escribir_Estatus(Status_App.Detenido, Msg) = False Then Log_App("", "Escribir estatus", "", "Iniciar ejecución", "Fallo", Msg)
             Cambio_Status(Status_TSS)
             Exit Function
         Else
@@ -910,7 +910,7 @@ Public Class CFDMain
 
         Dim Msg_S As String
         If Bandera_Star = True Then
-            If Class_Principal.Escribir_Estatus(2, Msg) = False Then
+            If Class_Principal.Escribir_Estatus(Status_App.Pausa, Msg) = False Then
                 Log_App("", "Escribir estatus", "", "Al ingresar a configuración", "Fallo", Msg)
                 MsgBox("No se puede cambiar el estado de la aplicación.", vbInformation + vbOKOnly, "Configuración")
                 Exit Sub : Else : Cambio_Status(Status_TSS)
@@ -966,7 +966,7 @@ Public Class CFDMain
         Dim Msg As String = ""
         Dim Msg_S As String
         If Bandera_Star = True Then
-            If Class_Principal.Escribir_Estatus(2, Msg) = False Then
+            If Class_Principal.Escribir_Estatus(Status_App.Pausa, Msg) = False Then
                 Log_App("", "Pausando aplicación", "", "MailToolStripMenuItem_Click", "Fallo", Msg)
                 MsgBox("No se puede cambiar el estado de la aplicación.", vbInformation + vbOKOnly, "Configuración")
                 Exit Sub : Else : Log_App("", "Pausando aplicación", "", "MailToolStripMenuItem_Click", "Ok", "")
@@ -992,7 +992,7 @@ Public Class CFDMain
         Dim Msg As String = ""
         Dim Msg_S As String
         If Bandera_Star = True Then
-            If Class_Principal.Escribir_Estatus(2, Msg) = False Then
+            If Class_Principal.Escribir_Estatus(Status_App.Pausa, Msg) = False Then
                 Log_App("", "Pausando aplicación", "", "GeneralesToolStripMenuItem_Click", "Fallo", Msg)
                 MsgBox("No se puede cambiar el estado de la aplicación", vbInformation + vbOKOnly, "Configuración")
                 Exit Sub : Else : Log_App("", "Pausando aplicación", "", "GeneralesToolStripMenuItem_Click", "Ok", "")
@@ -1016,7 +1016,7 @@ Public Class CFDMain
         Dim Msg As String = ""
         Dim BPS As Boolean = Bandera_Star
         If Bandera_Star = True Then
-            If Class_Principal.Escribir_Estatus(2, Msg) = False Then
+            If Class_Principal.Escribir_Estatus(Status_App.Pausa, Msg) = False Then
                 Log_App("", "Pausando aplicación", "", "GeneralesToolStripMenuItem_Click", "Fallo", Msg)
                 MsgBox("No se puede cambiar el estado de la aplicación", vbInformation + vbOKOnly, "Configuración")
                 Exit Sub : Else : Log_App("", "Pausando aplicación", "", "GeneralesToolStripMenuItem_Click", "Ok", "")
@@ -1042,7 +1042,7 @@ Public Class CFDMain
         Dim Msg As String = ""
         Dim BPS As Boolean = Bandera_Star
         If Bandera_Star = True Then
-            If Class_Principal.Escribir_Estatus(2, Msg) = False Then
+            If Class_Principal.Escribir_Estatus(Status_App.Pausa, Msg) = False Then
                 Log_App("", "Pausando aplicación", "", "GeneralesToolStripMenuItem_Click", "Fallo", Msg)
                 MsgBox("No se puede cambiar el estado de la aplicación", vbInformation + vbOKOnly, "Configuración")
                 Exit Sub : Else : Log_App("", "Pausando aplicación", "", "GeneralesToolStripMenuItem_Click", "Ok", "")

@@ -10,7 +10,7 @@ Public Class Class_Principal
             ' A missing status file is created holding 0 (stopped). The result of that write is
             ' what this call returns.
             If System.IO.File.Exists(Path_Form_P & "\" & Name_Status) = False Then
-                Status = 0
+                Status = Status_App.Detenido
                 If Escribir_Estatus(Status, Msge) = False Then
                     Return False
                 Else
@@ -25,7 +25,7 @@ Public Class Class_Principal
             Do While Not EOF(3)
                 cadena = LineInput(3)
                 If cadena = "" Then
-                    Status = 0
+                    Status = Status_App.Detenido
                     Msge = "Error al leer el estatus de la aplicación se le asigna detenido. "
                 Else
                     Status = cadena
@@ -79,31 +79,31 @@ Public Class Class_Principal
             ' A value with no Case (for example 6) leaves nombre_icono empty. New Icon("") then
             ' throws, so those values end in the Catch with Error.ico and False.
             Select Case Status
-                Case 0
+                Case Status_App.Detenido
                     nombre_icono = "Inactivo.ico"
                     Txt_Status = "Detenido..."
                     Bandera_Stop = True
-                Case 1
+                Case Status_App.Activo
                     nombre_icono = "Activo.ico"
                     Txt_Status = "Ejecutando..."
                     Bandera_Star = True
-                Case 2
+                Case Status_App.Pausa
                     nombre_icono = "Pausa.ico"
                     Txt_Status = "Pausado..."
                     Bandera_Pause = True
-                Case 3
+                Case Status_App.Config_General
                     nombre_icono = "Error.ico"
                     Txt_Status = msge_ & " (general)"
                     Bandera_Stop = True
-                Case 4
+                Case Status_App.Config_Usuario
                     nombre_icono = "Error.ico"
                     Txt_Status = msge_ & " (configuración usuario)"
                     Bandera_Stop = True
-                Case 5
+                Case Status_App.Config_Email
                     nombre_icono = "Error.ico"
                     Txt_Status = msge_ & " e-mail"
                     Bandera_Stop = True
-                Case -1
+                Case Status_App.Invalid
                     nombre_icono = "Error.ico"
                     Txt_Status = msge_
                     Bandera_Stop = True
