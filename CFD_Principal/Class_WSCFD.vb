@@ -346,7 +346,7 @@ Public Class Class_WSCFD
         Dim ResCFD As New CFDWEB.ClassRespConsultaCFD
 
         'Realizamos la llamada 
-        While Intento < 1
+        While Intento < Intentos
             Try
                 CXml_A = 0
                 CTxt_A = 0
@@ -443,7 +443,7 @@ Public Class Class_WSCFD
                 End If
 
                 'Si llego hasta este punto salgo de la función
-                Intento = 6
+                Intento = hasta
             Catch ex As Exception
                 If Not Sleep(Dormir) Then
                 End If
@@ -453,8 +453,8 @@ Public Class Class_WSCFD
             End Try
         End While
 
-        ' Intento is 6 only when the query went through; a call that threw on every attempt failed.
-        Consulta_WS = (Intento = 6)
+        ' Intento is hasta only when the query went through; a call that threw on every attempt failed.
+        Consulta_WS = (Intento = hasta)
 
     End Function
     Private Shared Function Guardar_RespuestaWS(ByVal Name_Config As String, ByVal Tusuario As Integer, ByVal Vuser As CFDWEB.ClassUsuario, _
@@ -866,7 +866,7 @@ Public Class Class_WSCFD
 
         Try
             'Realizamos la llamada al WS de descarga
-            While Intento < 1
+            While Intento < Intentos
 
                 Try
 
@@ -1050,7 +1050,7 @@ Public Class Class_WSCFD
                 Return True
             End If
 
-            While Intento < 1
+            While Intento < Intentos
 
                 Try
                     objA.Timeout = TimerWS
@@ -1118,7 +1118,7 @@ Public Class Class_WSCFD
                     MSgE = "Error al actualizar fechas en WS " & ex.Message
                     Log_App(Perfil, "Actualizando", "", "ActualizacionBD", "Fallo", MSgE)
                 End Try
-                Intento = 6
+                Intento = hasta
             End While
 
             ' Only a call that threw gets here.
@@ -1241,7 +1241,7 @@ Public Class Class_WSCFD
                 Msge = ex.Message
             End Try
             'Ahora ya podemos llamar al WS para actualizar la fecha de lectura
-            While Intento < 1
+            While Intento < Intentos
 
                 Try
                     If how < 0 Then
@@ -1310,7 +1310,7 @@ Public Class Class_WSCFD
 
                     End If
                 End Try
-                Intento = 6
+                Intento = hasta
             End While
 
         Catch ex As Exception
