@@ -704,11 +704,9 @@ Public Class Class_WSCFD
                             If xBD = 0 Then
                                 '_____________>> Modificado el 12-06-2010
 
-                                Dim str5 As String() = {"insert into ", DB_Name_NoDescargados, "(TipoU,Usuario,Pas,IdDocto,Rfc_Receptor,Formato,PathD,NameFile,Perfil,PathO,query) values (" _
-                                    , CStr(Vuser.TipoUsuario), ",'", SqlTexto(Vuser.Usuario), "', '", SqlTexto(Class_Config.ProtegerClave(Vuser.Password)), "','", _
-                                    SqlTexto(RespuestaWS(X).IdDocto), "','", SqlTexto(RespuestaWS(X).RFC_Receptor), "','", Ext, "','", SqlTexto(PathO.ToString), "','", SqlTexto(Nomdinamico), "','", SqlTexto(Name_Config), "','", SqlTexto(PathPerfil), "',", sqlD, ")"}
-
-                                RutaQuery = String.Concat(str5)
+                                RutaQuery = "insert into " & DB_Name_NoDescargados & "(TipoU,Usuario,Pas,IdDocto,Rfc_Receptor,Formato,PathD,NameFile,Perfil,PathO,query) values (" _
+                                    & Vuser.TipoUsuario & ",'" & SqlTexto(Vuser.Usuario) & "', '" & SqlTexto(Class_Config.ProtegerClave(Vuser.Password)) & "','" & _
+                                    SqlTexto(RespuestaWS(X).IdDocto) & "','" & SqlTexto(RespuestaWS(X).RFC_Receptor) & "','" & Ext & "','" & SqlTexto(PathO.ToString) & "','" & SqlTexto(Nomdinamico) & "','" & SqlTexto(Name_Config) & "','" & SqlTexto(PathPerfil) & "'," & sqlD & ")"
 
                                 If EjecutaQuery(RutaQuery, msg) = False Then
                                     Log_App(Name_Config, "Guardar", RespuestaWS(X).IdDocto & "." & Ext, "Guardar_RespuestaWS", "Fallo", "Error al guardar archivos a descargar " & msg)
@@ -790,10 +788,9 @@ Public Class Class_WSCFD
                                     Log_App(Name_Config, "Descargados", RespuestaWS(X).IdDocto, "Guardar_RespuestaWS", "Ok", "No se descargo ningun archivo de este documento ")
                                 End If
                             Else
-                                Dim sqlU() As String = {" update ", DB_Name_Descargados, " set ", Ext, "= true where Iddocto='", _
-                                                        SqlTexto(RespuestaWS(X).IdDocto), "' and Rfc_Receptor='", SqlTexto(RespuestaWS(X).RFC_Receptor), "' and Perfil='", SqlTexto(Name_Config), "'"}
-                                Dim SqlU1 As String = String.Concat(sqlU)
-                                If EjecutaQuery(SqlU1, msg) = False Then
+                                Dim sqlU As String = " update " & DB_Name_Descargados & " set " & Ext & "= true where Iddocto='" & _
+                                                        SqlTexto(RespuestaWS(X).IdDocto) & "' and Rfc_Receptor='" & SqlTexto(RespuestaWS(X).RFC_Receptor) & "' and Perfil='" & SqlTexto(Name_Config) & "'"
+                                If EjecutaQuery(sqlU, msg) = False Then
                                     Log_App(Name_Config, "Actualizando BD ", RespuestaWS(X).IdDocto, "Guardar_RespuestaWS", "Fallo", "Al hacer la actualizacion de archivo descargado " & msg)
                                     If Bandera_CEmail = True Then
                                         Err_Mail = True
@@ -983,7 +980,6 @@ Public Class Class_WSCFD
         Dim MSgE As String
         Dim how As Integer = -1
         Dim avalible As Boolean
-        Dim Msga As String
         Dim Qstring As String
         Dim strng As String
         Dim strng_encontrado As String
@@ -1073,8 +1069,7 @@ Public Class Class_WSCFD
                                 If tipo = 1 Then
 
                                     '   Eliminar actualizado
-                                    Msga = "Delete from " & DB_Name_NoActualizado & " where iddoc='"
-                                    Qstring = Msga & SqlTexto(ResA.Contenido(V).IdDocumento) & "' and rfc_receptor='" & SqlTexto(ResA.Contenido(V).RFC_Receptor) & _
+                                    Qstring = "Delete from " & DB_Name_NoActualizado & " where iddoc='" & SqlTexto(ResA.Contenido(V).IdDocumento) & "' and rfc_receptor='" & SqlTexto(ResA.Contenido(V).RFC_Receptor) & _
                                         "' and formato ='" & SqlTexto(ResA.Contenido(V).Formato) & "' and perfil= '" & SqlTexto(Perfil) & "'"
                                     EjecutaQuery(Qstring, Msg)
                                 Else
@@ -1096,8 +1091,7 @@ Public Class Class_WSCFD
                                         EjecutaQuery(Qstring, Msg)
                                     End If
 
-                                    Msga = "Delete from " & DB_Name_NoDescargados & " where iddocto='"
-                                    Qstring = Msga & SqlTexto(ResA.Contenido(V).IdDocumento) & "' and rfc_receptor='" & SqlTexto(ResA.Contenido(V).RFC_Receptor) & _
+                                    Qstring = "Delete from " & DB_Name_NoDescargados & " where iddocto='" & SqlTexto(ResA.Contenido(V).IdDocumento) & "' and rfc_receptor='" & SqlTexto(ResA.Contenido(V).RFC_Receptor) & _
                                         "' and formato ='" & SqlTexto(ResA.Contenido(V).Formato) & "' and perfil= '" & SqlTexto(Perfil) & "'"
                                     EjecutaQuery(Qstring, Msg)
                                 End If
@@ -1190,7 +1184,6 @@ Public Class Class_WSCFD
         Dim ProxyG As System.Net.WebProxy
         Dim how As Integer = -1
         Dim avalible As Boolean
-        Dim Msga As String
         Dim Qstring As String
         Dim strng As String
         Dim strng_buscado As String
@@ -1278,8 +1271,7 @@ Public Class Class_WSCFD
                                 Msge = "Documento actualizado " & strng
                                 Log_App(Perfil, "Actualizando", strng, "Actualizar_FechaB", "Ok", Msge)
                                 '   Eliminar actualizado
-                                Msga = "Delete from " & DB_Name_NoActualizado & " where iddoc='"
-                                Qstring = Msga & SqlTexto(resA.Contenido(V).IdDocumento) & "' and rfc_receptor='" & SqlTexto(resA.Contenido(V).RFC_Receptor) & _
+                                Qstring = "Delete from " & DB_Name_NoActualizado & " where iddoc='" & SqlTexto(resA.Contenido(V).IdDocumento) & "' and rfc_receptor='" & SqlTexto(resA.Contenido(V).RFC_Receptor) & _
                                     "' and formato ='" & SqlTexto(resA.Contenido(V).Formato) & "' and perfil= '" & SqlTexto(Perfil) & "'"
 
                                 If EjecutaQuery(Qstring, Msge) = False Then
