@@ -40,17 +40,17 @@ Public Class CFDMain
 
 
     Private Sub CFDMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim h As String = String.Empty
-        Dim h_Mail As String = String.Empty
+        Dim NameApp As String = String.Empty
+        Dim MensajeApp As String = String.Empty
         Dim msg As String = String.Empty
         Dim Msg_S As String
         Dim Msg_Mail As String
         ' Clears the designer placeholder texts before any status or progress is shown.
         Reiniciar()
-        ' On False, h is used as the dialog title and h_Mail as its text.
-        If Class_Config.BuscarAppOpen(h, h_Mail) = False Then
+        ' On False, NameApp is used as the dialog title and MensajeApp as its text.
+        If Class_Config.BuscarAppOpen(NameApp, MensajeApp) = False Then
             Me.TimerPrincipal.Enabled = False
-            MsgBox(h_Mail, vbOKOnly + vbExclamation, h)
+            MsgBox(MensajeApp, vbOKOnly + vbExclamation, NameApp)
             Me.Close()
             End
         End If
@@ -402,19 +402,19 @@ Public Class CFDMain
         Dim Str_segundos As String = ""
         Dim msg As String = "", Msg_S As String
         Dim Msg_Mail As String
-        Dim Tr_Milisegundos As Long
+        Dim Tr_Segundos As Long
         Dim Estado As Integer
         Status_TSS.Text = ""
         If Minutos_Ciclo >= 0 Then
-            ' Despite its name, this value is in seconds, one per tick. For example, Minutos_Ciclo
+            ' This value is in seconds, one per tick. For example, Minutos_Ciclo
             ' = 5 gives 300, so the download fires on the tick after Segundos reaches 300. With
             ' Minutos_Ciclo = 0 the countdown is empty and every tick goes straight to a download.
-            Tr_Milisegundos = Minutos_Ciclo * 60
+            Tr_Segundos = Minutos_Ciclo * 60
             Application.DoEvents()
-            If Segundos < Tr_Milisegundos Then
+            If Segundos < Tr_Segundos Then
 
                 Segundos = Segundos + 1
-                CalcularMinutos_segundos(Tr_Milisegundos - Segundos, Str_minutos, Str_segundos)
+                CalcularMinutos_segundos(Tr_Segundos - Segundos, Str_minutos, Str_segundos)
                 Status_TSS.Text = "Próximo ciclo en: " & Str_minutos & ":" & Str_segundos & " (mm:ss)"
                 ' Segundos equals 1 only on the first tick of each cycle. This makes log purging
                 ' run once per cycle instead of every second.
@@ -692,22 +692,22 @@ Public Class CFDMain
     ''' <summary>
     ''' Formats a second count as zero-padded mm:ss. For example, 299 gives "04" and "59".
     ''' </summary>
-    Private Function CalcularMinutos_segundos(ByVal Tregistros As Integer, ByRef Minutos As String, ByRef segundos As String) As Boolean
+    Private Function CalcularMinutos_segundos(ByVal TSegundos As Integer, ByRef Minutos As String, ByRef segundos As String) As Boolean
         Dim Res_minutos As Integer
 
         ''Variables de cálculo de minutos
         Dim per As Integer = 60
         Dim Residuo As Integer, ResDos As Integer
-        If Tregistros >= per Then
+        If TSegundos >= per Then
             '' Calculando nuestro Segundos del reloj.
-            Residuo = Tregistros Mod per
+            Residuo = TSegundos Mod per
             If Residuo >= 0 And Residuo <= 9 Then
                 segundos = "0" & Residuo
             Else
                 segundos = Residuo
             End If
             ''Calculando nuestros minutos del reloj.
-            Res_minutos = NG(Tregistros, ResDos, per)
+            Res_minutos = NG(TSegundos, ResDos, per)
             Minutos = Res_minutos
             If Minutos >= 0 And Minutos <= 9 Then
                 Minutos = "0" & Minutos
@@ -717,10 +717,10 @@ Public Class CFDMain
         Else
             ''En esta parte se calcularájn si los minutos son menores que 1
             Minutos = "00"
-            If Tregistros >= 0 And Tregistros <= 9 Then
-                segundos = "0" & Tregistros
+            If TSegundos >= 0 And TSegundos <= 9 Then
+                segundos = "0" & TSegundos
             Else
-                segundos = Tregistros
+                segundos = TSegundos
 
             End If
         End If

@@ -1576,12 +1576,12 @@ Public Class Class_WSCFD
 
         Try
             '___________>> Modificado el 12-06-2010
-            Dim Msg1 As String = "Select IdDocto,Rfc_Receptor,Formato,PathO,PathD,NameFile from " & DB_Name_NoDescargados & _
+            Dim sqlBD As String = "Select IdDocto,Rfc_Receptor,Formato,PathO,PathD,NameFile from " & DB_Name_NoDescargados & _
                 " where Perfil= '" & SqlTexto(name_config) & "' "
 
             'Preguntamos si hay elementos que descargar
 
-            If EjecutaQueryNoDescargados(Msg1, Vx, Limits, msg) = False Then
+            If EjecutaQueryNoDescargados(sqlBD, Vx, Limits, msg) = False Then
                 MSgE = "Error al consultar los archivos no descargados " & msg
                 Return False
             End If
@@ -1616,7 +1616,7 @@ Public Class Class_WSCFD
 
                             '__________________>> Modificado el 12-06-2010
 
-                            Msg1 = "update " & DB_Name_NoDescargados & " set descargado = true where IdDocto='" & _
+                            sqlBD = "update " & DB_Name_NoDescargados & " set descargado = true where IdDocto='" & _
                                 SqlTexto(DownWS.IdDocumento) & "' and Rfc_Receptor='" & SqlTexto(DownWS.RFC_Receptor) & "' and Formato='" & _
                                 SqlTexto(DownWS.Formato) & "' and perfil ='" & SqlTexto(name_config) & "'"
 
@@ -1625,12 +1625,12 @@ Public Class Class_WSCFD
 
                             '_____________>> Modificado el 12-06-2010
 
-                            Msg1 = "update " & DB_Name_NoDescargados & " set descargado=true , Mover=true where IdDocto='" & _
+                            sqlBD = "update " & DB_Name_NoDescargados & " set descargado=true , Mover=true where IdDocto='" & _
                              SqlTexto(DownWS.IdDocumento) & "' and Rfc_Receptor='" & SqlTexto(DownWS.RFC_Receptor) & "' and Formato='" & _
                              SqlTexto(DownWS.Formato) & "' and perfil ='" & SqlTexto(name_config) & "'"
                         End If
 
-                        If EjecutaQuery(Msg1, MSgE) = False Then
+                        If EjecutaQuery(sqlBD, MSgE) = False Then
                             Log_App(name_config, "Actualizar registro BD", TempVT, "DescargandoLosNoDescargados", "Fallo", MSgE)
                         End If
                     End If
