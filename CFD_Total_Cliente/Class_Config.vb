@@ -344,11 +344,11 @@ Public Class Class_Config
 
     End Function
     Public Shared Function BuscarNameConfig(ByVal New_name As String) As Boolean
-        Dim lowe As Integer
-        lowe = Cantidad_usuarios - 1
+        Dim upper As Integer
+        upper = Cantidad_usuarios - 1
 
-        If lowe = -1 Then Return True
-        For x As Integer = 0 To lowe
+        If upper = -1 Then Return True
+        For x As Integer = 0 To upper
 
             If New_name = Inf_Cliente(x).Nombre_Config Then Return False
         Next
@@ -524,7 +524,7 @@ Public Class Class_Config
         End Try
         Return True
     End Function
-    Public Shared Function BorrarLineConfig(ByVal nAME_CONFIG As String, ByVal Confignow As Class_TodoConfig, ByRef Err As String) As Boolean
+    Public Shared Function BorrarLineConfig(ByVal Name_Config As String, ByVal Confignow As Class_TodoConfig, ByRef Err As String) As Boolean
         Try
             Dim InfUsuario As New Datos_Config
             Dim MsgError As String = ""
@@ -532,7 +532,7 @@ Public Class Class_Config
             upper = UBound(Confignow.C_Cliente)
             For x As Integer = 0 To upper
 
-                If nAME_CONFIG <> Confignow.C_Cliente(x).Nombre_Config Then
+                If Name_Config <> Confignow.C_Cliente(x).Nombre_Config Then
                     InfUsuario.Nombre_Perfil = Confignow.C_Cliente(x).Nombre_Config
                     InfUsuario.Tipo_Usuario = Confignow.C_Cliente(x).Tipo_usuario
                     InfUsuario.Usuario = Confignow.C_Cliente(x).Usuario

@@ -25,7 +25,7 @@ Public Class Configuracion_Cfd_Total
     Private Sub Cfd_Total_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
     End Sub
     'Carga el formulario
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Configuracion_Cfd_Total_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = Me.Text & " " & Ver
         ' The configs are read and shown before the open-application check, so read errors can
         ' appear even when the form then closes.
