@@ -761,7 +761,6 @@ Public Class CFDMain
         End If
     End Function
     Private Sub TSLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSLog.Click
-        Dim Time As Long = 0
         Dim Pathp As String
         Pathp = Config_g.Path_Log_App
         ' The folder is created first so Explorer never opens a path that does not exist.
@@ -947,7 +946,6 @@ Public Class CFDMain
     End Sub
 
     Private Sub LogToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogToolStripMenuItem.Click
-        Dim Time As Long = 0
         Dim Pathp As String
         Pathp = Config_g.Path_Log_App
         Class_Principal.CreaEstaCarpeta(Pathp)
@@ -1014,7 +1012,6 @@ Public Class CFDMain
     Private Sub UsuariosToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UsuariosToolStripMenuItem1.Click
         Dim frm As Configuracion_Cfd_Total
         Dim Msg As String = ""
-        Dim BPS As Boolean = Bandera_Star
         If Bandera_Star = True Then
             If Class_Principal.Escribir_Estatus(Status_App.Pausa, Msg) = False Then
                 Log_App("", "Pausando aplicación", "", "GeneralesToolStripMenuItem_Click", "Fallo", Msg)
@@ -1040,7 +1037,6 @@ Public Class CFDMain
     Private Sub ProxyToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProxyToolStripMenuItem1.Click
         Dim frm As Configuracion_Cfd_Total
         Dim Msg As String = ""
-        Dim BPS As Boolean = Bandera_Star
         If Bandera_Star = True Then
             If Class_Principal.Escribir_Estatus(Status_App.Pausa, Msg) = False Then
                 Log_App("", "Pausando aplicación", "", "GeneralesToolStripMenuItem_Click", "Fallo", Msg)

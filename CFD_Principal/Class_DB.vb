@@ -82,7 +82,6 @@ Public Class Class_DB
         Dim cm As String = "' + '''' + '"
         Dim cc As String = " , "
         Dim ccom As String = cm + cc + cm
-        Dim value As New ClassFormato_cliente
         Try
             Query = ""
             Query = "'Insert into " & name_db & " (perfil,IdDocto, Serie,Folio,RFC_Receptor, NoEmisor,FechaDocto,Fechaproceso,Monto,TipoTransaccion,TipoEnvio,Xml,pdf,txt,Path,NameFile,PathO,referencia) values (" & cm & TextoSQL(TextoSQL(Perfil)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.IdDocto)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.Serie)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.Folio)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.RFC_Receptor)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.NoEmisor)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.FechaDocto)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.FechaProceso)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.Monto)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.TipoTransaccion)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.TipoEnvio)) & cm & cc & Respuesta_WS.Formato.xml & cc & Respuesta_WS.Formato.Pdf & cc & Respuesta_WS.Formato.txt & cc & cm & TextoSQL(TextoSQL(RutaD)) & ccom & TextoSQL(TextoSQL(NombreA)) & ccom & TextoSQL(TextoSQL(RutaO)) & ccom & TextoSQL(TextoSQL(Respuesta_WS.Referencia)) & cm & ")'"
@@ -115,9 +114,6 @@ Public Class Class_DB
 
 
     Public Shared Function Insert_DB_Correcto(ByVal Name_DB As String, ByVal Perfil As String, ByVal Respuesta_WS As ClassContenido_Cliente, ByVal RutaDestino As String, ByVal RutaOrigen As String, ByVal NombreA As String, ByRef msg As String) As Boolean
-        Dim c As String = "'"
-        Dim cc As String = " , "
-        Dim ccom As String = c + cc + c
         Try
             Dim Query As String = ""
             Query = "Insert into " & Name_DB & " (IdDocto, Serie,Folio,RFC_Receptor, NoEmisor,FechaDocto,Fechaproceso,Monto,TipoTransaccion,TipoEnvio,Xml,pdf,txt,Path,NameFile,PathO,Perfil) values (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
@@ -145,10 +141,7 @@ Public Class Class_DB
     End Function
 
     Public Shared Function Insert_DB_InCorrecto(ByVal Name_DB As String, ByVal Perfil As String, ByVal Respuesta_WS As ClassContenido_Cliente, ByVal Ftxt As Boolean, ByVal Fpdf As Boolean, ByVal Fxml As Boolean, ByVal RutaDestino As String, ByVal RutaOrigen As String, ByVal NombreA As String, ByRef Val As ClassFormato_cliente, ByRef msg As String, ByVal FCom As Boolean) As Boolean
-        Dim c As String = "'"
-        Dim cc As String = " , "
         Dim value As New ClassFormato_cliente
-        Dim ccom As String = c + cc + c
         Try
             Dim Query As String = ""
             Query = "Insert into " & Name_DB & " (IdDocto, Serie,Folio,RFC_Receptor, NoEmisor,FechaDocto,Fechaproceso,Monto,TipoTransaccion,TipoEnvio,Xml,pdf,txt,com,Path,NameFile,PathO ,perfil,referencia) values (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"

@@ -168,7 +168,6 @@ Public Class Class_Principal
             FileClose(52)
         Catch ex As Exception
             FileClose(52)
-            Dim msge As String = "Error al Escribir log verifique, que exista la siguiente ruta " & PathLog_App & ex.Message
             Return False
         End Try
         Return True
@@ -274,7 +273,6 @@ Public Class Class_Principal
         Try
             Dim Carpeta As New System.IO.DirectoryInfo(path)
             Dim aArchivos() As System.IO.FileInfo = Carpeta.GetFiles
-            Dim asArchivos() As String = Nothing
             Dim lIndice As Integer = Nothing
             Dim dfecha As Date
             Dim fechacarpeta As Date

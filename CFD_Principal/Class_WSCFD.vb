@@ -1322,9 +1322,6 @@ Public Class Class_WSCFD
 
         Dim MsgBD As String = ""
         Dim Vx As Class_Actualizar_Descargados() = Nothing
-        Dim strng_buscado As String = ""
-        Dim strng_encontrado As String = ""
-        Dim strng As String = ""
         Dim sqlBD As String
         Dim xA As Integer
         Dim Limitop As Integer
@@ -1387,9 +1384,6 @@ Public Class Class_WSCFD
 
         Dim MsgBD As String = ""
         Dim Vx As Class_Actualizar_Descargados() = Nothing
-        Dim strng_buscado As String = ""
-        Dim strng_encontrado As String = ""
-        Dim strng As String = ""
         Dim sqlBD As String
         Dim Limitop As Integer
         Dim xA As Integer
@@ -1475,9 +1469,6 @@ Public Class Class_WSCFD
                                                           ByVal name_config As String, ByRef msge As String) As Boolean
         Dim Limits As Integer
         Dim Vx As Class_Actualizar_DescargadosNo() = Nothing
-        Dim strng_buscado As String = ""
-        Dim strng_encontrado As String = ""
-        Dim strng As String = ""
         Dim MsgNo As String = ""
         Dim sqlBD As String
         Dim xA As Integer

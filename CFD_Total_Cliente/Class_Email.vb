@@ -158,7 +158,6 @@ Public Class Class_Email
         ' Accepts the extension when ".EXT." occurs in the dot-joined list closed by a dot, so only
         ' a whole entry matches: a one-letter extension such as C or an empty one does not.
         Dim strDOM1 As String = ""
-        Dim Posicion1 As Long = 0
         Dim blnOK As Boolean = False
 
         ' Adds the leading dot so the match starts at the beginning of a list entry.

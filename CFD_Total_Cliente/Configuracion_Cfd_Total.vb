@@ -54,7 +54,6 @@ Public Class Configuracion_Cfd_Total
     End Sub
     'imprime los datos de la configuracion
     Private Function PrintConfig(ByVal item As Integer) As Boolean
-        Dim Rollback As Boolean = False
         ' With zero or fewer profiles, the combo is left as it was.
         If Cantidad_usuarios > 0 Then
             Cmb_Perfil.Items.Clear()

@@ -56,7 +56,6 @@ Public Class FormCliente
 
     Private Sub FormCliente_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        Dim vName_Xml = ""
         '      Configurar el load
 
         Me.Width = 350
@@ -370,9 +369,7 @@ Public Class FormCliente
         Dim password As String
         Dim respuesta As Class_WebService_CFD.Respuesta
         Dim Tipo_Usuario_Text As String
-        Dim Perfil As String
         Dim usuario As String
-        Dim BRespuesta As Boolean
 
         Dim Mws_Cfd As New Class_WebService_CFD
         respuesta = New Class_WebService_CFD.Respuesta
@@ -538,17 +535,8 @@ Public Class FormCliente
 
     Private Sub CmbSigCongRuta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbSigCongRuta.Click
 
-        Dim mForm_config As New FormCliente
         Dim mensaje As String
         Dim Path_Descarga As String
-        Dim Msg_Proxy As String
-        Dim Msg_Icon As MsgBoxStyle
-        Dim NProxy As ConexionProxy.Credenciales_Proxy
-        Dim BRespuesta As Boolean
-        Dim mensaje_error As String
-        Dim Dir As System.IO.Directory
-        Dim Directorio As String
-        Dim Msg As String
 
         ' txtPathDownload is read-only, so only CmdDescarga_Click fills it, and only with a folder
         ' that passed ReadFolder.
