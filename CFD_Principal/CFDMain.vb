@@ -744,14 +744,11 @@ Public Class CFDMain
     ''' </summary>
     Public Function NG(ByVal TotalR As Integer, ByVal bandera As Boolean, ByVal maxreg As Long) As Integer
         Dim PreRes As Double
-        Dim Posicion As String
         PreRes = TotalR / maxreg
 
         If bandera = True Then
             Return Int(PreRes)
         Else
-
-            Posicion = InStr(Str(PreRes), ".", vbTextCompare)
 
             Dim cadena() As String = Split(PreRes, ".")
             PreRes = cadena(0)

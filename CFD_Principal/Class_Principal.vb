@@ -258,10 +258,8 @@ Public Class Class_Principal
 
 
             ListBox1.Items.Add(vect & "  " & Valor)
-            Dim contador As Integer
-            contador = ListBox1.Items.Count - 1
             ' Selecting the last item scrolls the list to the newest message.
-            ListBox1.SelectedIndex = contador
+            ListBox1.SelectedIndex = ListBox1.Items.Count - 1
 
             Return True
         Catch ex As Exception
@@ -379,10 +377,9 @@ Public Class Class_Principal
         If cadena1 = "" Then
             cadena1 = lineaerrorf
         Else
-            Dim cadena1s As String = cadena1
             ' Lines are joined with LF followed by CR, in that order. cadena1 keeps growing across
             ' calls until it is reset elsewhere.
-            cadena1 = cadena1s & vbLf & vbCr & lineaerrorf
+            cadena1 = cadena1 & vbLf & vbCr & lineaerrorf
         End If
         Return cadena1
     End Function

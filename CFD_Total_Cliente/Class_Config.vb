@@ -916,7 +916,7 @@ Public Class Class_Config
         Try
             Dim Contar As Integer = 0
             Dim AppProceso As Process = Process.GetCurrentProcess()
-            NameApp = AppProceso.ProcessName.ToString()
+            NameApp = AppProceso.ProcessName
 
 
             For Each ProcesoVar As Process In Process.GetProcesses
