@@ -252,12 +252,12 @@ Public Class Class_Principal
     End Function
     Public Shared Function VerInfo(ByVal i As Integer, ByVal ListBox1 As ListBox, ByVal Valor As String) As Boolean
         Try
-            Dim vect As String = Format(Now, "hh:mm:ss tt")
+            Dim Hora As String = Format(Now, "hh:mm:ss tt")
 
             ListBox1.ForeColor = Color.Black
 
 
-            ListBox1.Items.Add(vect & "  " & Valor)
+            ListBox1.Items.Add(Hora & "  " & Valor)
             ' Selecting the last item scrolls the list to the newest message.
             ListBox1.SelectedIndex = ListBox1.Items.Count - 1
 

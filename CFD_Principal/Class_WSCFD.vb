@@ -978,8 +978,8 @@ Public Class Class_WSCFD
         Dim ProxyG As WebProxy
         Dim ResA As CFDWEB.ClassRespActualizaCFD
         Dim MSgE As String
-        Dim how As Integer = -1
-        Dim avalible As Boolean
+        Dim Ultimo As Integer = -1
+        Dim Vacio As Boolean
         Dim Qstring As String
         Dim strng As String
         Dim strng_encontrado As String
@@ -1011,28 +1011,28 @@ Public Class Class_WSCFD
                 For V = 0 To Actualizar
                     Application.DoEvents()
                     If tipo = 1 Then
-                        avalible = String.IsNullOrEmpty(Lista_DescargaBD(V).Formato) And _
+                        Vacio = String.IsNullOrEmpty(Lista_DescargaBD(V).Formato) And _
                             String.IsNullOrEmpty(Lista_DescargaBD(V).IdDocumento) And String.IsNullOrEmpty(Lista_DescargaBD(V).RFC_Receptor)
 
-                        If avalible = True Then Continue For
-                        how = how + 1
-                        ReDim Preserve Miobjeto_A(how)
-                        Miobjeto_A(how) = New CFDWEB.ClassActualiza
-                        Miobjeto_A(how).Formato = Lista_DescargaBD(V).Formato
-                        Miobjeto_A(how).IdDocumento = Lista_DescargaBD(V).IdDocumento
-                        Miobjeto_A(how).RFC_Receptor = Lista_DescargaBD(V).RFC_Receptor
+                        If Vacio = True Then Continue For
+                        Ultimo = Ultimo + 1
+                        ReDim Preserve Miobjeto_A(Ultimo)
+                        Miobjeto_A(Ultimo) = New CFDWEB.ClassActualiza
+                        Miobjeto_A(Ultimo).Formato = Lista_DescargaBD(V).Formato
+                        Miobjeto_A(Ultimo).IdDocumento = Lista_DescargaBD(V).IdDocumento
+                        Miobjeto_A(Ultimo).RFC_Receptor = Lista_DescargaBD(V).RFC_Receptor
 
                     Else
-                        avalible = String.IsNullOrEmpty(Lista_DescargaNO(V).Formato) And _
+                        Vacio = String.IsNullOrEmpty(Lista_DescargaNO(V).Formato) And _
                            String.IsNullOrEmpty(Lista_DescargaNO(V).IdDocumento) And String.IsNullOrEmpty(Lista_DescargaNO(V).RFC_Receptor)
 
-                        If avalible = True Then Continue For
-                        how = how + 1
-                        ReDim Preserve Miobjeto_A(how)
-                        Miobjeto_A(how) = New CFDWEB.ClassActualiza
-                        Miobjeto_A(how).Formato = Lista_DescargaNO(V).Formato
-                        Miobjeto_A(how).IdDocumento = Lista_DescargaNO(V).IdDocumento
-                        Miobjeto_A(how).RFC_Receptor = Lista_DescargaNO(V).RFC_Receptor
+                        If Vacio = True Then Continue For
+                        Ultimo = Ultimo + 1
+                        ReDim Preserve Miobjeto_A(Ultimo)
+                        Miobjeto_A(Ultimo) = New CFDWEB.ClassActualiza
+                        Miobjeto_A(Ultimo).Formato = Lista_DescargaNO(V).Formato
+                        Miobjeto_A(Ultimo).IdDocumento = Lista_DescargaNO(V).IdDocumento
+                        Miobjeto_A(Ultimo).RFC_Receptor = Lista_DescargaNO(V).RFC_Receptor
 
                     End If
                 Next
@@ -1041,7 +1041,7 @@ Public Class Class_WSCFD
             End Try
 
             Actualizar = Miobjeto_A.Length - 1
-            If how < 0 Then
+            If Ultimo < 0 Then
                 Msg = "No hay registros a actualizar."
                 Return True
             End If
@@ -1182,8 +1182,8 @@ Public Class Class_WSCFD
         Dim Intento As Integer
         Dim objA As New CFDWEB.Service
         Dim ProxyG As System.Net.WebProxy
-        Dim how As Integer = -1
-        Dim avalible As Boolean
+        Dim Ultimo As Integer = -1
+        Dim Vacio As Boolean
         Dim Qstring As String
         Dim strng As String
         Dim strng_buscado As String
@@ -1211,18 +1211,18 @@ Public Class Class_WSCFD
             Try
                 Actualizar = Lista_DescargaB.Length - 1
                 For V = 0 To Actualizar
-                    avalible = String.IsNullOrEmpty(Lista_DescargaB(V).Formato) And _
+                    Vacio = String.IsNullOrEmpty(Lista_DescargaB(V).Formato) And _
                             String.IsNullOrEmpty(Lista_DescargaB(V).IdDocumento) And _
                             String.IsNullOrEmpty(Lista_DescargaB(V).RFC_Receptor)
 
-                    If avalible = True Then Continue For
+                    If Vacio = True Then Continue For
                     Application.DoEvents()
-                    how = how + 1
-                    ReDim Preserve Miobjeto_A(how)
-                    Miobjeto_A(how) = New CFDWEB.ClassActualiza
-                    Miobjeto_A(how).Formato = Lista_DescargaB(V).Formato
-                    Miobjeto_A(how).IdDocumento = Lista_DescargaB(V).IdDocumento
-                    Miobjeto_A(how).RFC_Receptor = Lista_DescargaB(V).RFC_Receptor
+                    Ultimo = Ultimo + 1
+                    ReDim Preserve Miobjeto_A(Ultimo)
+                    Miobjeto_A(Ultimo) = New CFDWEB.ClassActualiza
+                    Miobjeto_A(Ultimo).Formato = Lista_DescargaB(V).Formato
+                    Miobjeto_A(Ultimo).IdDocumento = Lista_DescargaB(V).IdDocumento
+                    Miobjeto_A(Ultimo).RFC_Receptor = Lista_DescargaB(V).RFC_Receptor
 
                     If Bandera_Stop = True Then
                         Log_App(Perfil, "Detener aplicación", "", "Actualizar_FechaB", "Ok", Stop_String)
@@ -1237,11 +1237,11 @@ Public Class Class_WSCFD
             While Intento < Intentos
 
                 Try
-                    If how < 0 Then
+                    If Ultimo < 0 Then
                         Msge = "No hay documentos a actualizar "
                         Return False
                     End If
-                    Actualizar = how
+                    Actualizar = Ultimo
                     objA.Timeout = TimerWS
 
                     resA = objA.ActualizaCFD(wsuser, Miobjeto_A)
