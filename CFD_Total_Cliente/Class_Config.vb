@@ -921,7 +921,7 @@ Public Class Class_Config
 
             For Each ProcesoVar As Process In Process.GetProcesses
                 Application.DoEvents()
-                If Not ProcesoVar Is Nothing AndAlso (NameApp = ProcesoVar.ProcessName OrElse MismoProgramaMono(ProcesoVar, NameApp)) Then
+                If Not ProcesoVar Is Nothing AndAlso MismoProgramaMono(ProcesoVar, NameApp) Then
                     Contar = Contar + 1
                 End If
             Next
@@ -938,11 +938,13 @@ Public Class Class_Config
     End Function
 
     ''' <summary>
-    ''' Under Mono another process is named after the runtime (mono-sgen), not after the program it
-    ''' runs; its command line names the program.
+    ''' A process of the program's name is the program. Under Mono another process is named after the
+    ''' runtime (mono-sgen), not after the program it runs; its command line names the program.
+    ''' A process that ended before it could be read is not counted.
     ''' </summary>
     Private Shared Function MismoProgramaMono(ByVal Proceso As Process, ByVal NameApp As String) As Boolean
         Try
+            If Proceso.ProcessName = NameApp Then Return True
             If Not Proceso.ProcessName.StartsWith("mono") Then Return False
             Return IO.File.ReadAllText("/proc/" & Proceso.Id & "/cmdline").Split(ChrW(0)).Any(Function(Arg) IO.Path.GetFileNameWithoutExtension(Arg) = NameApp)
         Catch ex As Exception

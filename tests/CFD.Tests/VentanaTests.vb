@@ -76,6 +76,25 @@ Public Class VentanaTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The open-instance check of both programs' start, while other processes start and end: one that
+    ''' ended during the check is not counted, and the check still finds no second instance.
+    ''' </summary>
+    <Fact>
+    Public Sub Instancia_abierta_no_cuenta_procesos_que_terminan()
+        Using Bucle As Process = Process.Start("bash", "-c ""for i in $(seq 300); do sleep 0.03 & sleep 0.01; done; wait""")
+            Try
+                Do Until Bucle.HasExited
+                    Dim NameApp As String = "", MensajeApp As String = ""
+                    Assert.True(Class_Config.BuscarAppOpen(NameApp, MensajeApp), MensajeApp)
+                    Assert.Equal("", MensajeApp)
+                Loop
+            Finally
+                If Not Bucle.HasExited Then Bucle.Kill()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Log_crea_la_carpeta_y_la_abre()
         Dim Carpeta As String = ""
