@@ -30,8 +30,8 @@ Public Class FormCliente
     Public BProxy As Boolean
 
     Private Sub cmbSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbSalir.Click
-        Dispose()
         Close()
+        Dispose()
     End Sub
 
     Private Sub cmbIniciar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbIniciar.Click

@@ -37,6 +37,27 @@ Public Class AsistenteTests
     End Sub
 
     ''' <summary>
+    ''' Nueva shows the wizard over the settings window; Cancelar closes it and gives the window back.
+    ''' </summary>
+    <Fact>
+    Public Sub Cancelar_devuelve_la_ventana_de_configuracion()
+        NuevaCarpeta()
+        Using Ventana As New Configuracion_Cfd_Total
+            Mensajes(AddressOf Ventana.Show)
+            Using Reloj As New Timer With {.Interval = 100}
+                AddHandler Reloj.Tick, Sub()
+                                           For Each Asistente As FormCliente In Application.OpenForms.OfType(Of FormCliente)().ToList()
+                                               Asistente.cmbSalir.PerformClick()
+                                           Next
+                                       End Sub
+                Reloj.Start()
+                Ventana.cmbAgregar.PerformClick()
+            End Using
+            Assert.True(Ventana.Enabled)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Last step: a profile is saved only with a file format checked (CFDi and Nómina choose the
     ''' family, not a format), and an edit that could not be written is not reported as saved.
     ''' </summary>
